@@ -25,15 +25,6 @@ Partial Public Class Form1
     Private t7 As DateTime
     Private t9 As DateTime
 
-    ''' <summary>
-    ''' These calls go into the chat client's native library. Each say routine checks DapiIsVZThere
-    ''' first and speaks nothing when it returns False.
-    ''' </summary>
-    Private Declare Function DapiIsVZThere Lib "vzdapi.dll" () As Boolean
-
-    Private Declare Function DapiSpeak Lib "vzdapi.dll" (ByVal txt As String, _
-    ByVal Timeout As Integer) As Boolean
-
 
     Private Sub CB_Pointsround_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_Pointsround.SelectedIndexChanged
         ' Find The Points for a Avie

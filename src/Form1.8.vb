@@ -6,12 +6,21 @@ Imports System.Windows.Forms
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function DapiSpeak Lib "vzdapi.dll" (ByVal txt As String, ByVal Timeout As Integer) As Boolean
     ' Global array to hold Avie Names
     ' WHICH array to hold Avie Words
 
     Dim n As DateTime
     Dim v As DateTime
+    Dim StartTime As DateTime
+    Dim FinishTime As DateTime
+    Dim LoopTime As DateTime
+    Dim l As DateTime
+    Dim af As DateTime
+    Dim m As DateTime
+    Dim ag As DateTime
+    Dim ah As DateTime
+    Dim o As DateTime
+    Dim ai As DateTime
 
     Private Sub Button_Recover_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Recover.Click
 

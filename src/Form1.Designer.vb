@@ -111,12 +111,12 @@ Partial Class Form1
     Public Shared Total_Day As Integer
     Public Shared Total_Month As Integer
 
-    Private Declare Ansi Function DapiStart Lib "vzdapi.dll" (ByRef AppName As String) As Boolean
+    Private Declare Ansi Function DapiStart Lib "vzdapi.dll" (ByVal AppName As String) As Boolean
     Private Declare Ansi Function DapiStop Lib "vzdapi.dll" () As Integer
     Private Declare Ansi Function DapiIsVZThere Lib "vzdapi.dll" () As Boolean
-    Private Declare Ansi Function DapiGetText Lib "vzdapi.dll" (ByRef Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
-    Private Declare Ansi Function DapiSpeak Lib "vzdapi.dll" (ByRef txt As String, ByVal Timeout As Integer) As Boolean
-    Private Declare Ansi Function DapiESP Lib "vzdapi.dll" (ByRef Avatar As String, ByRef txt As String, ByVal Timeout As Integer) As Boolean
+    Private Declare Ansi Function DapiGetText Lib "vzdapi.dll" (ByVal Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
+    Private Declare Ansi Function DapiSpeak Lib "vzdapi.dll" (ByVal txt As String, ByVal Timeout As Integer) As Boolean
+    Private Declare Ansi Function DapiESP Lib "vzdapi.dll" (ByVal Avatar As String, ByVal txt As String, ByVal Timeout As Integer) As Boolean
 
     Public Shared version_no As String = "v1.02"
     Public Shared interval As Integer = 500

@@ -1,0 +1,115 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs Form1 the way a host does: in a working folder of its own holding a small dictionary, the
+''' chat transcript that the vzdapi stand-in keeps, and settings with the 0.1 s speak delay.
+''' </summary>
+Friend Module Host
+
+    Friend Const Words As String = "bird,bed,red,rig,dig,big,bide,bier,bridge,abridged,brigade,dogs,zebra"
+
+    ''' <summary>An exception in an event handler that Windows Forms would otherwise swallow.</summary>
+    Private failure As Exception
+
+    Friend Function OpenForm(Optional ByVal withDictionary As Boolean = True) As Form1
+        failure = Nothing
+        RemoveHandler Application.ThreadException, AddressOf Failed
+        AddHandler Application.ThreadException, AddressOf Failed
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "solvevio-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Directory.SetCurrentDirectory(folder)
+        If withDictionary Then File.WriteAllText("Solvevio.dic", vbCrLf & Words.Replace(",", vbCrLf) & vbCrLf)
+        File.WriteAllText("vzchat.txt", "VZones: chat opened" & vbLf)
+        File.WriteAllText("SolvevioSettings.hbu", "SOLVEVIO SETTINGS FILE" & vbLf & "Round Length = 30" & vbLf &
+                          "Talk Delay = 0" & vbLf & "AutoRepeat = False" & vbLf & "List Results = Points Order" & vbLf)
+        ResetShared()
+        Dim form As New Form1()
+        form.Show()
+        Pump()
+        Return form
+    End Function
+
+    ''' <summary>Form1 keeps the game in Shared fields; each test starts from a fresh program.</summary>
+    Private Sub ResetShared()
+        For Each field As FieldInfo In GetType(Form1).GetFields(BindingFlags.Public Or BindingFlags.Static)
+            If TypeOf field.GetValue(Nothing) Is Array AndAlso field.Name <> "TBArray" AndAlso field.Name <> "TBArray2" Then
+                Dim values As Array = CType(field.GetValue(Nothing), Array)
+                Array.Clear(values, 0, values.Length)
+            End If
+        Next
+        Form1.hostname = "Unknown"
+        Form1.RoundNumber = 0
+        Form1.timeleft = 0
+        Form1.AutoRepeat = 0
+        Form1.TBAN = 1
+    End Sub
+
+    Private Sub Failed(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        failure = e.Exception
+    End Sub
+
+    ''' <summary>Lets the form handle its pending messages, and fails the test on a handler's exception.</summary>
+    Friend Sub Pump()
+        Application.DoEvents()
+        If failure IsNot Nothing Then Throw New Exception("the program failed", failure)
+    End Sub
+
+    ''' <summary>Presses a control's button as a person would.</summary>
+    Friend Sub Press(ByVal button As Button)
+        button.PerformClick()
+        Pump()
+    End Sub
+
+    Friend Function Chat() As String
+        Return File.ReadAllText("vzchat.txt")
+    End Function
+
+    Friend Sub Say(ByVal ParamArray lines() As String)
+        For Each line As String In lines
+            File.AppendAllText("vzchat.txt", line & vbLf)
+        Next
+    End Sub
+
+    ''' <summary>Pumps the form's messages until the condition holds, as the running program would.</summary>
+    Friend Sub RunUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10)
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(seconds)
+        Do Until condition()
+            If DateTime.Now > deadline Then Throw New TimeoutException("the program did not get there")
+            Pump()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+End Module
+
+''' <summary>
+''' Answers each message box the way a person would, and keeps the texts it was shown. Under Mono a
+''' MsgBox is a modal form in Application.OpenForms; setting its DialogResult answers it.
+''' </summary>
+Friend Class Answers
+    Implements IDisposable
+
+    Friend ReadOnly Shown As New List(Of String)
+    Private ReadOnly replies As Queue(Of DialogResult)
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private WithEvents Watch As New Timer With {.Interval = 20}
+
+    Friend Sub New(ByVal ParamArray replies() As DialogResult)
+        Me.replies = New Queue(Of DialogResult)(replies)
+        Watch.Start()
+    End Sub
+
+    Private Sub Watch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watch.Tick
+        For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If box.GetType().Name = "MessageBoxForm" AndAlso answered.Add(box) Then
+                Shown.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                box.DialogResult = If(replies.Count > 0, replies.Dequeue(), DialogResult.OK)
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Watch.Dispose()
+    End Sub
+End Class
