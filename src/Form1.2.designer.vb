@@ -129,6 +129,7 @@ Partial Public Class Form1
         Me.RichTextBox1.Location = New System.Drawing.Point(72, 40)
         Me.RichTextBox1.Name = "RichTextBox1"
         Me.RichTextBox1.Size = New System.Drawing.Size(56, 24)
+        Me.RichTextBox1.WordWrap = False
         Me.RichTextBox1.TabIndex = 46
         Me.RichTextBox1.TabStop = False
         Me.RichTextBox1.Text = "RichTextBox1"
@@ -349,6 +350,7 @@ Partial Public Class Form1
         Me.RTB_Points.Location = New System.Drawing.Point(56, 16)
         Me.RTB_Points.Name = "RTB_Points"
         Me.RTB_Points.Size = New System.Drawing.Size(72, 64)
+        Me.RTB_Points.WordWrap = False
         Me.RTB_Points.TabIndex = 8
         Me.RTB_Points.Text = ""
         '

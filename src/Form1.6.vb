@@ -226,9 +226,9 @@ Partial Public Class Form1
             ' separated by line feeds.
             searchindex = Array.IndexOf(AvieNames, myname)
             myname = AvieWords.GetValue(searchindex)
-            myindex = InStr(myname, Chr(10) & myword & Chr(10))
+            myindex = InStr(myname, Chr(10) & myword & Chr(10), CompareMethod.Text)
 
-            If myindex > -1 Then
+            If myindex > 0 Then
                 If myname.Length > myword.Length + 1 Then
                     ' This keeps the line feed before the word and drops the word and the line
                     ' feed after it. "DOG\nCAT\nEGG" finds "\nCAT\n" at 4, joins "DOG\n" with the
@@ -238,9 +238,9 @@ Partial Public Class Form1
                     AvieWords.SetValue(Mid(myname, 1, myindex), searchindex)
                 End If
             Else
-                If InStr(myname, myword & Chr(10)) = 0 Then
+                If InStr(myname, myword & Chr(10), CompareMethod.Text) = 1 Then
                     If myname.Length > myword.Length + 2 Then
-                        AvieWords.SetValue(Mid(myname, myword.Length + 1), searchindex)
+                        AvieWords.SetValue(Mid(myname, myword.Length + 2), searchindex)
                     Else
                         AvieWords.SetValue(" ", searchindex)
                     End If

@@ -8,7 +8,7 @@ Imports System.Reflection
 ''' </summary>
 Friend Module Host
 
-    Friend Const Words As String = "bird,bed,red,rig,dig,big,bide,bier,bridge,abridged,brigade,dogs,zebra"
+    Friend Const Words As String = "be,bird,bib,red,rig,big,bide,bridge,abridged,brigade,dogs,sled,zebra"
 
     ''' <summary>An exception in an event handler that Windows Forms would otherwise swallow.</summary>
     Private failure As Exception
@@ -56,10 +56,17 @@ Friend Module Host
         If failure IsNot Nothing Then Throw New Exception("the program failed", failure)
     End Sub
 
-    ''' <summary>Presses a control's button as a person would.</summary>
+    ''' <summary>Presses a button as a person would.</summary>
     Friend Sub Press(ByVal button As Button)
         button.PerformClick()
         Pump()
+    End Sub
+
+    ''' <summary>Starts hosting, then sets the round's name and starts the round.</summary>
+    Friend Sub StartRound(ByVal form As Form1, ByVal name As String)
+        If Form1.hostname = "Unknown" Then Press(form.Button_Start)
+        form.CB_NameLetters.Text = name
+        Press(form.Button_nextRound)
     End Sub
 
     Friend Function Chat() As String
@@ -72,8 +79,12 @@ Friend Module Host
         Next
     End Sub
 
+    Friend Function Lines(ByVal box As RichTextBox) As String()
+        Return box.Text.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
     ''' <summary>Pumps the form's messages until the condition holds, as the running program would.</summary>
-    Friend Sub RunUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10)
+    Friend Sub RunUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 15)
         Dim deadline As DateTime = DateTime.Now.AddSeconds(seconds)
         Do Until condition()
             If DateTime.Now > deadline Then Throw New TimeoutException("the program did not get there")
@@ -85,18 +96,26 @@ End Module
 
 ''' <summary>
 ''' Answers each message box the way a person would, and keeps the texts it was shown. Under Mono a
-''' MsgBox is a modal form in Application.OpenForms; setting its DialogResult answers it.
+''' MsgBox is a modal form in Application.OpenForms; setting its DialogResult answers it. A file
+''' dialog gets the next file name typed in and its Open or Save button pressed.
 ''' </summary>
 Friend Class Answers
     Implements IDisposable
 
     Friend ReadOnly Shown As New List(Of String)
     Private ReadOnly replies As Queue(Of DialogResult)
+    Private ReadOnly fileNames As Queue(Of String)
     Private ReadOnly answered As New HashSet(Of Form)
     Private WithEvents Watch As New Timer With {.Interval = 20}
 
+    ''' <summary>Replies go to the message boxes in turn, OK once they run out.</summary>
     Friend Sub New(ByVal ParamArray replies() As DialogResult)
+        Me.New(New String() {}, replies)
+    End Sub
+
+    Friend Sub New(ByVal fileNames() As String, ByVal ParamArray replies() As DialogResult)
         Me.replies = New Queue(Of DialogResult)(replies)
+        Me.fileNames = New Queue(Of String)(fileNames)
         Watch.Start()
     End Sub
 
@@ -105,9 +124,22 @@ Friend Class Answers
             If box.GetType().Name = "MessageBoxForm" AndAlso answered.Add(box) Then
                 Shown.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
                 box.DialogResult = If(replies.Count > 0, replies.Dequeue(), DialogResult.OK)
+            ElseIf box.GetType().Name = "DialogForm" AndAlso box.Visible AndAlso answered.Add(box) Then
+                Dim parts As List(Of Control) = Descendants(box)
+                parts.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileNames.Dequeue()
+                parts.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
             End If
         Next
     End Sub
+
+    Private Shared Function Descendants(ByVal parent As Control) As List(Of Control)
+        Dim all As New List(Of Control)
+        For Each child As Control In parent.Controls
+            all.Add(child)
+            all.AddRange(Descendants(child))
+        Next
+        Return all
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Dispose()
