@@ -163,9 +163,7 @@ Partial Public Class Form1
                 Button_saywords.Enabled = False
                 Button_ViewAll.Enabled = False
                 MenuItemRemoveWord.Enabled = False
-                ' increment round number and display
-                RoundNumber += 1
-                ' The resumed round is one past the saved number, which counts finished rounds.
+                ' display the round number: the backup holds the round that was running
                 TextBox1.Text = RoundNumber
                 Label_RoundNumber.Text = "Round Number = " & TextBox1.Text
                 'say the next round(of recoveries)

@@ -24,6 +24,11 @@ Friend Module Host
         File.WriteAllText("vzchat.txt", "VZones: chat opened" & vbLf)
         File.WriteAllText("SolvevioSettings.hbu", "SOLVEVIO SETTINGS FILE" & vbLf & "Round Length = 30" & vbLf &
                           "Talk Delay = 0" & vbLf & "AutoRepeat = False" & vbLf & "List Results = Points Order" & vbLf)
+        Return Reopen()
+    End Function
+
+    ''' <summary>Starts the program afresh in the current working folder, as after a restart.</summary>
+    Friend Function Reopen() As Form1
         ResetShared()
         Dim form As New Form1()
         form.Show()
@@ -68,6 +73,20 @@ Friend Module Host
         form.CB_NameLetters.Text = name
         Press(form.Button_nextRound)
     End Sub
+
+    ''' <summary>Plays a one-second round of Big Red with these ESPs to its end.</summary>
+    Friend Function FinishedRound(ByVal form As Form1, ByVal ParamArray espLines() As String) As Form1
+        form.NumericUpDown1.Value = 1
+        StartRound(form, "Big Red")
+        Say(espLines)
+        RunUntil(Function() form.Button_nextRound.Enabled)
+        Return form
+    End Function
+
+    ''' <summary>A finished round of Big Red: Ann sent bird and bide (4 points), Bob rig (2 points).</summary>
+    Friend Function PlayedRound() As Form1
+        Return FinishedRound(OpenForm(), "ESP from Ann: bird", "ESP from Ann: bide", "ESP from Bob: rig")
+    End Function
 
     Friend Function Chat() As String
         Return File.ReadAllText("vzchat.txt")

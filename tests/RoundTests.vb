@@ -144,19 +144,9 @@ Public Class RoundTests
         End Using
     End Sub
 
-    ''' <summary>Plays a one-second round of Big Red to its end.</summary>
-    Private Shared Function FinishedRound(ByVal ParamArray espLines() As String) As Form1
-        Dim form As Form1 = OpenForm()
-        form.NumericUpDown1.Value = 1
-        StartRound(form, "Big Red")
-        Say(espLines)
-        RunUntil(Function() form.Button_nextRound.Enabled)
-        Return form
-    End Function
-
     <Fact>
     Public Sub ListWordsSpeaksEachPlayersWords()
-        Using form As Form1 = FinishedRound("ESP from Ann: bird", "ESP from Ann: bide", "ESP from Bob: rig")
+        Using form As Form1 = PlayedRound()
             Press(form.Button_ListWords)
             Assert.EndsWith("Host: List Of Valid Words sent in" & vbLf & "Host: Ann :- bird , bide" & vbLf &
                             "Host: Bob :- rig" & vbLf & "Host: End Of List" & vbLf, Chat())
@@ -168,7 +158,7 @@ Public Class RoundTests
 
     <Fact>
     Public Sub OnePlayersWordsAreShownSaidAndEsped()
-        Using form As Form1 = FinishedRound("ESP from Ann: bird", "ESP from Ann: bide", "ESP from Bob: rig")
+        Using form As Form1 = PlayedRound()
             form.CB_AvieNames.SelectedIndex = 0
             Pump()
             Assert.Equal("bird" & vbLf & "bide" & vbLf, form.RTB_AvieWords.Text)
@@ -184,7 +174,7 @@ Public Class RoundTests
 
     <Fact>
     Public Sub RemoveWordRevokesItsPointsAndKeepsThePlayersOtherWords()
-        Using form As Form1 = FinishedRound("ESP from Ann: bird", "ESP from Ann: bide", "ESP from Ann: rig", "ESP from Bob: rig")
+        Using form As Form1 = FinishedRound(OpenForm(), "ESP from Ann: bird", "ESP from Ann: bide", "ESP from Ann: rig", "ESP from Bob: rig")
             Assert.Equal({"Ann = 6", "Bob = 2"}, Lines(form.rtb_pointsday))
             form.ListBox1.SelectedItem = "BIDE Sent by Ann"
             Using answers As New Answers(DialogResult.Yes)
@@ -241,7 +231,7 @@ Public Class RoundTests
 
     <Fact>
     Public Sub NextRoundAsksWhenScoresWereNotRead()
-        Using form As Form1 = FinishedRound()
+        Using form As Form1 = FinishedRound(OpenForm())
             Using answers As New Answers(DialogResult.No)
                 Press(form.Button_nextRound)
                 Assert.Equal({"You have not run scores, do you wish to continue ?"}, answers.Shown)
