@@ -74,6 +74,14 @@ Friend Module Host
         Press(form.Button_nextRound)
     End Sub
 
+    ''' <summary>Adds points by hand in the view that the button opens, as the host does with Add.</summary>
+    Friend Sub AddPoints(ByVal form As Form1, ByVal view As Button, ByVal name As String, ByVal points As Integer)
+        Press(view)
+        form.tb_pointsmanual.Text = name
+        form.NUD_manualadd.Value = points
+        Press(form.Button_addpoints)
+    End Sub
+
     ''' <summary>Plays a one-second round of Big Red with these ESPs to its end.</summary>
     Friend Function FinishedRound(ByVal form As Form1, ByVal ParamArray espLines() As String) As Form1
         form.NumericUpDown1.Value = 1

@@ -74,11 +74,8 @@ Public Class HostToolsTests
     Private Shared Function TieBreaker() As Form1
         Dim form As Form1 = OpenForm()
         Press(form.Button_Start)
-        Press(form.Button_pointsday)
         For Each name As String In {"Ann", "Bob", "Cid"}
-            form.tb_pointsmanual.Text = name
-            form.NUD_manualadd.Value = 5
-            Press(form.Button_addpoints)
+            AddPoints(form, form.Button_pointsday, name, 5)
         Next
         Press(form.Button_TieBreaker)
         For Each item As String In {"5 - Ann", "5 - Bob"}
@@ -86,10 +83,6 @@ Public Class HostToolsTests
         Next
         Press(form.Button_StartTie)
         Return form
-    End Function
-
-    Private Shared Function TiePicks(ByVal form As Form1) As String()
-        Return Lines(form.RTB_TieBreaker)
     End Function
 
     <Fact>
@@ -101,7 +94,7 @@ Public Class HostToolsTests
             Press(form.Button_GetNumbers)
             Assert.EndsWith("ESP to Ann: Your Pick of 42 Has been Accepted" & vbLf &
                             "ESP to Bob: Your Pick of 42 Has Already been sent in, Please pick again" & vbLf, Chat())
-            Assert.Equal({"Ann - 42"}, TiePicks(form))
+            Assert.Equal({"Ann - 42"}, Lines(form.RTB_TieBreaker))
             Say("ESP from Bob: 50")
             Press(form.Button_GetNumbers)
             Assert.EndsWith("ESP to Bob: Your Pick of 50 Has been Accepted" & vbLf, Chat())
@@ -111,7 +104,7 @@ Public Class HostToolsTests
             Say("ESP from Ann: 60")
             Press(form.Button_GetNumbers)
             Assert.EndsWith("ESP to Ann: Your Pick has been change to 60" & vbLf, Chat())
-            Assert.Equal({"Ann - 60", "Bob - 50"}, TiePicks(form))
+            Assert.Equal({"Ann - 60", "Bob - 50"}, Lines(form.RTB_TieBreaker))
         End Using
     End Sub
 
@@ -124,7 +117,7 @@ Public Class HostToolsTests
             Assert.Contains("Host: Everyone May Answer" & vbLf, Chat())
             Say("ESP from Ann: 42", "ESP from Zed: 7")
             Press(form.Button_GetNumbers)
-            Assert.Equal({"Ann - 42", "Zed - 7"}, TiePicks(form))
+            Assert.Equal({"Ann - 42", "Zed - 7"}, Lines(form.RTB_TieBreaker))
         End Using
     End Sub
 
@@ -149,7 +142,7 @@ Public Class HostToolsTests
             form.MI_AutoFill.PerformClick()
             Pump()
             Assert.EndsWith("Host: Bob Has not answered and a Number has been randomly picked for them" & vbLf & "Host:  ++ End Of List ++ " & vbLf, Chat())
-            Dim picks As String() = TiePicks(form)
+            Dim picks As String() = Lines(form.RTB_TieBreaker)
             Assert.Equal("Ann - 42", picks(0))
             Assert.Matches("^Bob - ([1-9]|[1-9][0-9]|100)$", picks(1))
             Assert.NotEqual("Bob - 42", picks(1))

@@ -1,14 +1,6 @@
 ''' <summary>Jobs 12 to 18: the points views, Say, Add, Update, Add to Month, Save and Load, and DP Draw.</summary>
 Public Class PointsTests
 
-    ''' <summary>Adds points by hand in the view that the button opens, as the host does with Add.</summary>
-    Private Shared Sub AddPoints(ByVal form As Form1, ByVal view As Button, ByVal name As String, ByVal points As Integer)
-        Press(view)
-        form.tb_pointsmanual.Text = name
-        form.NUD_manualadd.Value = points
-        Press(form.Button_addpoints)
-    End Sub
-
     <Fact>
     Public Sub ViewsShowTheirListAndPickingAPlayerShowsTheirPoints()
         Using form As Form1 = PlayedRound()
