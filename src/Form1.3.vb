@@ -204,7 +204,7 @@ Partial Public Class Form1
 
         RTB_Points.Clear()
         If filename <> "" Then
-            RTB_Points.LoadFile(filename, RichTextBoxStreamType.PlainText)
+            RTB_Points.Text = File.ReadAllText(filename).Replace(vbCrLf, vbLf)
 
             round = InStr(1, RTB_Points.Text, "============Round Points===============", CompareMethod.Binary)
             day = InStr(1, RTB_Points.Text, "============Daily Points===============", CompareMethod.Binary)

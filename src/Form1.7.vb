@@ -520,7 +520,7 @@ Partial Public Class Form1
 
             CB_NameLetters.Items.Clear()
 
-            RichTextBox1.LoadFile((OpenFileDialog1.FileName), RichTextBoxStreamType.PlainText)
+            RichTextBox1.Text = IO.File.ReadAllText(OpenFileDialog1.FileName).Replace(vbCrLf, vbLf)
 
             ' Each line ending in a line feed becomes one name-letters item.
             VBC = InStr(1, RichTextBox1.Text, vbLf)

@@ -45,8 +45,7 @@ Partial Public Class Form1
             ' The points file is optional. Only the main backup decides whether recovery runs.
             If File.Exists(recoverpath + "\Wianpoints.hps") Then _
                 Call loadpointsfile(recoverpath + "\Wianpoints.hps")
-            RichTextBox1.LoadFile(recoverpath + "\SolvevioMain.hbu", _
-                                         RichTextBoxStreamType.PlainText)
+            RichTextBox1.Text = File.ReadAllText(recoverpath + "\SolvevioMain.hbu").Replace(vbCrLf, vbLf)
             ' fill lb1 with words exchanged - start after the ** START OF WORDS *.. line
             ListBox1.Items.Clear()
 

@@ -87,9 +87,13 @@ Public Class PointsTests
 
     <Fact>
     Public Sub SavedPointsLoadBackAndAnotherFileIsRefused()
-        Dim saved As String, weeks As String()
+        Dim saved As String, weeks As String(), noWeeks As String
         Using form As Form1 = PlayedRound()
             AddPoints(form, form.Button_pointsmonth, "Cid", 10)
+            noWeeks = Path.Combine(CurDir(), "noweeks.hps")
+            Using answers As New Answers({noWeeks})
+                Press(form.Button_savepoints)
+            End Using
             Press(form.Button_pointsday)
             Using answers As New Answers(DialogResult.Yes)
                 Press(form.button_movepoints)
@@ -110,6 +114,14 @@ Public Class PointsTests
             Assert.Equal({"Cid = 10", "Ann = 4", "Bob = 2"}, Lines(form.rtb_pointsmonth))
             Assert.Equal(weeks, Lines(form.RTB_weekbyweek))
             Assert.Equal(4, weeks.Length)
+            ' A file with month points and no week by week log.
+            Using answers As New Answers({noWeeks})
+                Press(form.Button_Loadpoints)
+            End Using
+            Assert.Equal({"Ann = 4", "Bob = 2"}, Lines(form.rtb_pointsround))
+            Assert.Equal({"Ann = 4", "Bob = 2"}, Lines(form.rtb_pointsday))
+            Assert.Equal({"Cid = 10"}, Lines(form.rtb_pointsmonth))
+            Assert.Equal("", form.RTB_weekbyweek.Text)
             File.WriteAllText("other.hps", "Ann = 4" & vbLf)
             Using answers As New Answers({Path.Combine(CurDir(), "other.hps")})
                 Press(form.Button_Loadpoints)
