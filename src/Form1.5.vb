@@ -510,8 +510,8 @@ Partial Public Class Form1
             appendtext = "Starting New Round"
             DapiSpeak(appendtext, 5000)
             Button_sayletters.PerformClick()
-            RunBackUp()
             timeleft = Convert.ToInt32(NumericUpDown1.Value)
+            RunBackUp()
             ' AutoRepeat keeps the round length that timeleft counts down from.
             AutoRepeat = timeleft
             TextBox1.Text = CStr(timeleft)

@@ -195,6 +195,28 @@ Public Class HostToolsTests
     End Sub
 
     <Fact>
+    Public Sub RecoverResumesARoundNotYetReadAmongTheLoadedNames()
+        Using form As Form1 = OpenForm()
+            AddPoints(form, form.Button_pointsmonth, "Cid", 10)
+            File.WriteAllText("names.txt", "Big Red" & vbLf & "Sun Hat" & vbLf & "Old Cab" & vbLf)
+            Using answers As New Answers({Path.Combine(CurDir(), "names.txt")})
+                form.MenuItem3.PerformClick()
+            End Using
+            form.NumericUpDown1.Value = 6
+            Press(form.Button_Start)
+            Press(form.Button_nextRound)
+        End Using
+        Using form As Form1 = Reopen()
+            Press(form.Button_Recover)
+            Assert.EndsWith("Host: CountDown Currently Paused at 6 Seconds remaining" & vbLf, Chat())
+            Assert.Equal("Round Number = 1", form.Label_RoundNumber.Text)
+            Assert.Equal({"Big Red", "Sun Hat", "Old Cab"}, form.CB_NameLetters.Items.Cast(Of String)())
+            Assert.Equal(0, form.CB_NameLetters.SelectedIndex)
+            Assert.Equal({"Cid = 10"}, Lines(form.rtb_pointsmonth))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RecoverReportsAFinishedRoundOrThatThereIsNoFile()
         Using form As Form1 = OpenForm()
             Using answers As New Answers()
