@@ -82,6 +82,14 @@ Friend Module Host
         Press(form.Button_addpoints)
     End Sub
 
+    ''' <summary>Writes a names file with this text and loads it through Load Names, as the host does.</summary>
+    Friend Sub LoadNames(ByVal form As Form1, ByVal text As String)
+        File.WriteAllText("names.txt", text)
+        Using answers As New Answers({Path.Combine(CurDir(), "names.txt")})
+            form.MenuItem3.PerformClick()
+        End Using
+    End Sub
+
     ''' <summary>Plays a one-second round of Big Red with these ESPs to its end.</summary>
     Friend Function FinishedRound(ByVal form As Form1, ByVal ParamArray espLines() As String) As Form1
         form.NumericUpDown1.Value = 1

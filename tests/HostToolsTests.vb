@@ -198,10 +198,7 @@ Public Class HostToolsTests
     Public Sub RecoverResumesARoundNotYetReadAmongTheLoadedNames()
         Using form As Form1 = OpenForm()
             AddPoints(form, form.Button_pointsmonth, "Cid", 10)
-            File.WriteAllText("names.txt", "Big Red" & vbLf & "Sun Hat" & vbLf & "Old Cab" & vbLf)
-            Using answers As New Answers({Path.Combine(CurDir(), "names.txt")})
-                form.MenuItem3.PerformClick()
-            End Using
+            LoadNames(form, "Big Red" & vbLf & "Sun Hat" & vbLf & "Old Cab" & vbLf)
             form.NumericUpDown1.Value = 6
             Press(form.Button_Start)
             Press(form.Button_nextRound)

@@ -14,17 +14,11 @@ Public Class RoundTests
     <Fact>
     Public Sub LoadNamesFillsTheNameBox()
         Using form As Form1 = OpenForm()
-            File.WriteAllText("names.txt", "Big Red" & vbLf & "Dog Sled" & vbLf & "Zebra")
-            Using answers As New Answers({Path.Combine(CurDir(), "names.txt")})
-                form.MenuItem3.PerformClick()
-            End Using
+            LoadNames(form, "Big Red" & vbLf & "Dog Sled" & vbLf & "Zebra")
             Assert.Equal({"Big Red", "Dog Sled", "Zebra"}, form.CB_NameLetters.Items.Cast(Of String)())
             Assert.Equal("Big Red", form.CB_NameLetters.Text)
             ' A file saved on Windows, whose last name is three letters: every name comes in, without its CR.
-            File.WriteAllText("names.txt", "Big Red" & vbCrLf & "Sun Hat" & vbCrLf & "Cab" & vbCrLf)
-            Using answers As New Answers({Path.Combine(CurDir(), "names.txt")})
-                form.MenuItem3.PerformClick()
-            End Using
+            LoadNames(form, "Big Red" & vbCrLf & "Sun Hat" & vbCrLf & "Cab" & vbCrLf)
             Assert.Equal({"Big Red", "Sun Hat", "Cab"}, form.CB_NameLetters.Items.Cast(Of String)())
         End Using
     End Sub
