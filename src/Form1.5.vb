@@ -589,12 +589,15 @@ Partial Public Class Form1
                     ' chat line begins.
                     Do While MainLoop1 < Probe
                         MainLoop1 = InStr(MainLoop2 + 1, RichTextBox1.Text, vbLf)
+                        ' No LF after the banner: its line is the last, so the search ends.
+                        If MainLoop1 < 1 Then MainLoop1 = RichTextBox1.TextLength + 1
                         If MainLoop1 < Probe Then
                             MainLoop2 = MainLoop1
                         End If
                     Loop
-                    MainLoop1 = InStr(MainLoop2, RichTextBox1.Text, ": ")
-                    ' The host name is the text from after that LF up to the first ": ". For
+                    MainLoop1 = InStr(MainLoop2 + 1, RichTextBox1.Text, ": ")
+                    ' The host name is the text from after that LF, or from the start of the text
+                    ' when the banner's line is the first, up to the first ": ". For
                     ' "\nHost: * banner *" it is "Host".
                     hostname = Mid(RichTextBox1.Text, MainLoop2 + 1, MainLoop1 - MainLoop2 - 1)
                 End If

@@ -9,6 +9,26 @@ Public Class RoundTests
             Assert.Equal("Host", Form1.hostname)
             Assert.True(form.Button_nextRound.Enabled)
         End Using
+        ' The banner's line may be the first of the chat text, with no LF before it.
+        File.WriteAllText("vzchat.txt", "")
+        Using form As Form1 = Reopen()
+            Press(form.Button_Start)
+            Assert.Equal("Host:  * Solvevio by Fenbedex v1.02 * " & vbLf & "Host: Your Host is Host" & vbLf, Chat())
+        End Using
+        ' Or the last, with no LF after it, as the chat client may give it.
+        Using form As Form1 = Reopen()
+            Dim dropLastLf As Threading.Tasks.Task = Threading.Tasks.Task.Run(
+                Sub()
+                    Do Until Chat().EndsWith("Host: Your Host is Host" & vbLf & "Host:  * Solvevio by Fenbedex v1.02 * " & vbLf)
+                        Threading.Thread.Sleep(5)
+                    Loop
+                    File.WriteAllText("vzchat.txt", Chat().TrimEnd(vbLf(0)))
+                End Sub)
+            Press(form.Button_Start)
+            Assert.True(dropLastLf.IsCompleted)
+            Assert.EndsWith("Host:  * Solvevio by Fenbedex v1.02 * Host: Your Host is Host" & vbLf, Chat())
+            Assert.Equal("Host", Form1.hostname)
+        End Using
     End Sub
 
     <Fact>
