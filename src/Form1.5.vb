@@ -349,6 +349,8 @@ Partial Public Class Form1
                         ' "\nESP from Bob: cat\n", Temp is "Bob" and c is "cat".
                         Temp = Mid(RichTextBox1.Text, MainLoop + 9, SubLoop - MainLoop - 9)
                         Timer = InStr(SubLoop, RichTextBox1.Text, vbLf)
+                        ' The last line of the text may have no LF; its word runs to the end.
+                        If Timer < 1 Then Timer = RichTextBox1.TextLength + 1
                         c = Mid(RichTextBox1.Text, SubLoop + 2, Timer - SubLoop - 2)
                         If CheckWord(c) = True Then
                             ' A player is credited once per word, but different players can each

@@ -366,8 +366,10 @@ Partial Public Class Form1
                 myname = Mid(RichTextBox1.Text, myestop + 9, myestart3 - myestop - 9)
 
                 myestart = InStr(myestart3, RichTextBox1.Text, Chr(10))
+                If myestart < 1 Then myestart = RichTextBox1.TextLength + 1
 
-                ' The number is the text between ": " and the next line feed.
+                ' The number is the text between ": " and the next line feed, or the end of the
+                ' text on its last line.
                 mynumber = Mid(RichTextBox1.Text, myestart3 + 2, myestart - myestart3 - 2)
                 mynumbernr = MakeNumber(mynumber)
                 ' Only 1 to 100 is accepted. A later ESP from the same name overwrites the earlier

@@ -105,6 +105,11 @@ Public Class HostToolsTests
             Press(form.Button_GetNumbers)
             Assert.EndsWith("ESP to Ann: Your Pick has been change to 60" & vbLf, Chat())
             Assert.Equal({"Ann - 60", "Bob - 50"}, Lines(form.RTB_TieBreaker))
+            ' The last ESP may come without its LF.
+            File.AppendAllText("vzchat.txt", "ESP from Bob: 70")
+            Press(form.Button_GetNumbers)
+            Assert.EndsWith("ESP to Bob: Your Pick has been change to 70" & vbLf, Chat())
+            Assert.Equal({"Ann - 60", "Bob - 70"}, Lines(form.RTB_TieBreaker))
         End Using
     End Sub
 

@@ -128,6 +128,10 @@ Public Class RoundTests
             Assert.StartsWith(vbLf & " * TimeLeft * = 30" & vbLf & " * RoundNumber * = 1" & vbLf & " * RoundName * = Big Red" & vbLf &
                               " ** START OF WORDS ** " & vbLf & "BIRD Sent by Ann" & vbLf & "BIRD Sent by Bob" & vbLf & " ** END OF WORDS ** " & vbLf, backup)
             Assert.EndsWith(" ** START OF NAMES ** " & vbLf & " ** END OF NAMES ** " & vbLf, backup)
+            ' The last ESP may come without its LF.
+            File.AppendAllText("vzchat.txt", "ESP from Cid: bide")
+            Press(form.Button_GetWords)
+            Assert.Equal({"BIDE Sent by Cid", "BIRD Sent by Ann", "BIRD Sent by Bob"}, form.ListBox1.Items.Cast(Of String)())
         End Using
     End Sub
 
