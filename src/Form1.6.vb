@@ -468,7 +468,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Keeps only the ASCII digits '0' to '9' (codes 48 to 57) and joins them, so "4 2" gives 42
-    ''' and "a7b" gives 7. It returns 0 when there are no digits.
+    ''' and "a7b" gives 7. It returns 0 when there are no digits, or more than nine, which an Integer
+    ''' may not hold.
     ''' </summary>
     Private Function MakeNumber(ByVal word As String)
         Dim searchIndex As Integer
@@ -480,7 +481,7 @@ Partial Public Class Form1
                 tempvalue = tempvalue & Mid(word, searchIndex, 1)
             End If
         Next
-        If tempvalue = "" Then Return 0
+        If tempvalue = "" Or tempvalue.Length > 9 Then Return 0
         Return tempvalue
     End Function
 
