@@ -486,7 +486,7 @@ Partial Public Class Form1
             raw = 1
             ' ListBox2 gets each space-separated word of the name in lower case, e.g. "Big Red"
             ' gives "big" and "red".
-            Do While valid < CB_NameLetters.Text.Length And raw > 0
+            Do While valid <= CB_NameLetters.Text.Length And raw > 0
                 raw = InStr(valid, CB_NameLetters.Text, " ")
                 If raw > 0 Then
                     ListBox2.Items.Add(LCase(Mid(CB_NameLetters.Text, valid, raw - valid)))

@@ -149,7 +149,7 @@ Partial Public Class Form1
                 p2 = 1
                 ' This splits the name letters on single spaces into lowercase items, e.g. "Ab Cd"
                 ' gives "ab" and "cd". p2 = 0 marks the last piece.
-                Do While p1 < CB_NameLetters.Text.Length And p2 > 0
+                Do While p1 <= CB_NameLetters.Text.Length And p2 > 0
                     p2 = InStr(p1, CB_NameLetters.Text, " ")
                     If p2 > 0 Then ListBox2.Items.Add(LCase(Mid(CB_NameLetters.Text, p1, p2 - p1))) Else _
                     ListBox2.Items.Add(LCase(Mid(CB_NameLetters.Text, p1)))

@@ -219,6 +219,18 @@ Public Class HostToolsTests
     End Sub
 
     <Fact>
+    Public Sub NextRoundAndRecoverTakeTheNamesLastOneLetterWord()
+        Using form As Form1 = OpenForm()
+            StartRound(form, "Bird A")
+            Assert.Equal({"bird", "a"}, form.ListBox2.Items.Cast(Of String)())
+        End Using
+        Using form As Form1 = Reopen()
+            Press(form.Button_Recover)
+            Assert.Equal({"bird", "a"}, form.ListBox2.Items.Cast(Of String)())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RecoverReportsAFinishedRoundOrThatThereIsNoFile()
         Using form As Form1 = OpenForm()
             Using answers As New Answers()
