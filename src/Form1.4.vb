@@ -219,36 +219,38 @@ Partial Public Class Form1
                     word_count = word_count + 1
                 End If
             Loop
-            ' word_totals now holds points instead of a search position. Every name in
-            ' CB_AvieNames must also be in AvieNames and myarround, because GetValue(-1) throws.
+            ' word_totals now holds points instead of a search position. A name with no entry in
+            ' myarround, as after loading another points file, is left out, as in points order.
             place = Array.IndexOf(myarround, CB_AvieNames.Items(i))
-            word_totals = myarround2.GetValue(place)
-            t2 = Now()
+            If place > -1 Then
+                word_totals = myarround2.GetValue(place)
+                t2 = Now()
 
-            If word_count = 1 Then
-                If word_totals = 1 Then
-                    mystring = CB_AvieNames.Items(i) + " Sent in 1 Word for 1 Point"
-                    DapiSpeak(mystring, 5000)
+                If word_count = 1 Then
+                    If word_totals = 1 Then
+                        mystring = CB_AvieNames.Items(i) + " Sent in 1 Word for 1 Point"
+                        DapiSpeak(mystring, 5000)
+                    Else
+                        mystring = CB_AvieNames.Items(i) + " Sent in 1 Word for " + word_totals.ToString() + " Points"
+                        DapiSpeak(mystring, 5000)
+                    End If
                 Else
-                    mystring = CB_AvieNames.Items(i) + " Sent in 1 Word for " + word_totals.ToString() + " Points"
-                    DapiSpeak(mystring, 5000)
+                    If word_totals = 1 Then
+                        mystring = CB_AvieNames.Items(i) + " Sent in " + word_count.ToString() + " Words for 1 Point"
+                        DapiSpeak(mystring, 5000)
+                    Else
+                        mystring = CB_AvieNames.Items(i) + " Sent in " + word_count.ToString() + " Words for " + word_totals.ToString() + " Points"
+                        DapiSpeak(mystring, 5000)
+                    End If
                 End If
-            Else
-                If word_totals = 1 Then
-                    mystring = CB_AvieNames.Items(i) + " Sent in " + word_count.ToString() + " Words for 1 Point"
-                    DapiSpeak(mystring, 5000)
-                Else
-                    mystring = CB_AvieNames.Items(i) + " Sent in " + word_count.ToString() + " Words for " + word_totals.ToString() + " Points"
-                    DapiSpeak(mystring, 5000)
-                End If
-            End If
 
-            t3 = Now()
-            time2 = t3.Subtract(t2)
-            Do While time2.TotalMilliseconds < interval
                 t3 = Now()
                 time2 = t3.Subtract(t2)
-            Loop
+                Do While time2.TotalMilliseconds < interval
+                    t3 = Now()
+                    time2 = t3.Subtract(t2)
+                Loop
+            End If
             i = i + 1
         Loop
 

@@ -209,13 +209,13 @@ Partial Public Class Form1
             myindex = InStr(myname, " Sent by ")
             myname = Mid(myname, myindex + 9)
 
-            ' The name must exist in both the round and the day arrays, because a missing name
-            ' gives index -1 and SetValue rejects it.
+            ' Points are revoked where the name stands in the round and day arrays. A name missing
+            ' from one, as after Add to Month or loading another points file, has none there.
             searchindex = Array.IndexOf(myarround, myname)
-            myarround2.SetValue(myarround2.GetValue(searchindex) - LetterScore(myindex - 1), searchindex)
+            If searchindex > -1 Then myarround2.SetValue(myarround2.GetValue(searchindex) - LetterScore(myindex - 1), searchindex)
 
             searchindex = Array.IndexOf(myarrday, myname)
-            myarrday2.SetValue(myarrday2.GetValue(searchindex) - LetterScore(myindex - 1), searchindex)
+            If searchindex > -1 Then myarrday2.SetValue(myarrday2.GetValue(searchindex) - LetterScore(myindex - 1), searchindex)
             myword = Mid(ListBox1.SelectedItem, 1, myindex - 1)
             DapiESP(myname, "Your word '" & myword & "' Has been removed and the points Revoked", 5000)
             ListBox1.Items.Remove(ListBox1.SelectedItem)

@@ -41,6 +41,15 @@ Public Class PointsTests
                 Press(form.Button_saypoints)
                 Assert.Equal({"Error, No Points to Say"}, answers.Shown)
             End Using
+            ' After loading a points file whose round holds Ann alone, alpha order leaves Bob out.
+            File.WriteAllText("ann.hps", "============Round Points===============" & vbLf & "Ann = 7" & vbLf &
+                              "============Daily Points===============" & vbLf & "===========Monthly Points==============" & vbLf)
+            Using answers As New Answers({Path.Combine(CurDir(), "ann.hps")})
+                Press(form.Button_Loadpoints)
+            End Using
+            Press(form.Button_pointsround)
+            Press(form.Button_saypoints)
+            Assert.EndsWith("Host: List Of Totals" & vbLf & "Host: Ann Sent in 2 Words for 7 Points" & vbLf & "Host: End Of List" & vbLf, Chat())
         End Using
     End Sub
 

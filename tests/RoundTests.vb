@@ -219,6 +219,18 @@ Public Class RoundTests
             form.CB_AvieNames.SelectedIndex = 1
             form.CB_AvieNames.SelectedIndex = 0
             Assert.Equal({"rig"}, Lines(form.RTB_AvieWords))
+            ' After Add to Month no one is in the day, and only the round's points are revoked.
+            Press(form.Button_pointsday)
+            Using answers As New Answers(DialogResult.Yes)
+                Press(form.button_movepoints)
+            End Using
+            form.ListBox1.SelectedItem = "RIG Sent by Bob"
+            Using answers As New Answers(DialogResult.Yes)
+                form.MenuItemRemoveWord.PerformClick()
+            End Using
+            Assert.EndsWith("ESP to Bob: Your word 'RIG' Has been removed and the points Revoked" & vbLf, Chat())
+            Assert.Equal({"Ann = 2", "Bob = 0"}, Lines(form.rtb_pointsround))
+            Assert.Equal({"RIG Sent by Ann"}, form.ListBox1.Items.Cast(Of String)())
         End Using
     End Sub
 
