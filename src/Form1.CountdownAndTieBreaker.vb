@@ -41,13 +41,13 @@ Partial Public Class Form1
                         Button_GetWords.Enabled = True
                         Timer1.Enabled = True
                     Else
-                        l = DateAndTime.Now
+                        TimesUpStart = DateAndTime.Now
                         DapiSpeak("Times Up!!", 5000)
-                        af = DateAndTime.Now
+                        TimesUpFinish = DateAndTime.Now
                         ' This busy-waits `interval` milliseconds after speaking so spoken
                         ' messages are spaced apart. It blocks the UI thread for that time.
-                        Do Until af.Subtract(l).TotalMilliseconds >= interval
-                            af = DateAndTime.Now
+                        Do Until TimesUpFinish.Subtract(TimesUpStart).TotalMilliseconds >= interval
+                            TimesUpFinish = DateAndTime.Now
                         Loop
                         Button_ListWords.Enabled = True
                         Button_nextRound.Enabled = True
@@ -298,11 +298,11 @@ Partial Public Class Form1
         Array.Clear(RoundNames, 0, RoundNames.Length)
         Array.Clear(RoundPick, 0, RoundPick.Length)
         RTB_TieBreaker.Clear()
-        m = DateAndTime.Now
+        TieAnnounceStart = DateAndTime.Now
         DapiSpeak("Starting New TieBreaker", 5000)
-        ag = DateAndTime.Now
-        Do Until ag.Subtract(m).TotalMilliseconds >= interval
-            ag = DateAndTime.Now
+        TieAnnounceFinish = DateAndTime.Now
+        Do Until TieAnnounceFinish.Subtract(TieAnnounceStart).TotalMilliseconds >= interval
+            TieAnnounceFinish = DateAndTime.Now
         Loop
         Button_GetNumbers.Enabled = True
         GB_TieBreaker.Enabled = True
@@ -314,11 +314,11 @@ Partial Public Class Form1
         CheckedListBox1.Enabled = False
         Call WhoCan(1)
 
-        m = DateAndTime.Now
+        TieAnnounceStart = DateAndTime.Now
         DapiSpeak("Please ESP " & hostname & " a Number from 1 to 100 now", 5000)
-        ag = DateAndTime.Now
-        Do Until ag.Subtract(m).TotalMilliseconds >= interval
-            ag = DateAndTime.Now
+        TieAnnounceFinish = DateAndTime.Now
+        Do Until TieAnnounceFinish.Subtract(TieAnnounceStart).TotalMilliseconds >= interval
+            TieAnnounceFinish = DateAndTime.Now
         Loop
     End Sub
 
@@ -414,7 +414,7 @@ Partial Public Class Form1
                         ' A player with an accepted pick may change it, but only to a number no
                         ' one else holds. Each number belongs to at most one player.
                         If GetTextPick.GetValue(searchindex) <> RoundPick.GetValue(overlaped) Then
-                            n = DateAndTime.Now
+                            PickReplyStart = DateAndTime.Now
                             If Array.IndexOf(RoundPick, GetTextPick.GetValue(searchindex)) > -1 Then
                                 TB_Temp.Text = RoundPick.GetValue(overlaped)
                                 DapiESP(myname, "Your New Pick of " & RichTextBox1.Text & " Has Already been sent in, Your Number is still " & TB_Temp.Text, 5000)
@@ -422,15 +422,15 @@ Partial Public Class Form1
                                 RoundPick.SetValue(GetTextPick.GetValue(searchindex), overlaped)
                                 DapiESP(myname, "Your Pick has been change to " & RichTextBox1.Text, 5000)
                             End If
-                            ah = DateAndTime.Now
-                            Do Until ah.Subtract(n).TotalMilliseconds >= interval
-                                ah = DateAndTime.Now
+                            PickReplyFinish = DateAndTime.Now
+                            Do Until PickReplyFinish.Subtract(PickReplyStart).TotalMilliseconds >= interval
+                                PickReplyFinish = DateAndTime.Now
                             Loop
 
                         End If
 
                     Else
-                        n = DateAndTime.Now
+                        PickReplyStart = DateAndTime.Now
                         If Array.IndexOf(RoundPick, GetTextPick.GetValue(searchindex)) > -1 Then
                             DapiESP(myname, "Your Pick of " & RichTextBox1.Text & " Has Already been sent in, Please pick again", 5000)
                         Else
@@ -440,9 +440,9 @@ Partial Public Class Form1
                             DapiESP(myname, "Your Pick of " & RichTextBox1.Text & " Has been Accepted", 5000)
 
                         End If
-                        ah = DateAndTime.Now
-                        Do Until ah.Subtract(n).TotalMilliseconds >= interval
-                            ah = DateAndTime.Now
+                        PickReplyFinish = DateAndTime.Now
+                        Do Until PickReplyFinish.Subtract(PickReplyStart).TotalMilliseconds >= interval
+                            PickReplyFinish = DateAndTime.Now
                         Loop
 
                     End If
@@ -500,11 +500,11 @@ Partial Public Class Form1
         ' The upper bound of Next is exclusive, so the host picks from 1 to 100.
         myHostPick = RandomNumber.Next(1, 101)
         TB_Temp.Text = myHostPick
-        o = DateAndTime.Now
+        PickNumberStart = DateAndTime.Now
         DapiSpeak("The Host picks " & TB_Temp.Text, 5000)
-        ai = DateAndTime.Now
-        Do Until ai.Subtract(o).TotalMilliseconds >= interval
-            ai = DateAndTime.Now
+        PickNumberFinish = DateAndTime.Now
+        Do Until PickNumberFinish.Subtract(PickNumberStart).TotalMilliseconds >= interval
+            PickNumberFinish = DateAndTime.Now
         Loop
 
         For myIndex = 0 To RoundNames.Length - 1
@@ -530,23 +530,23 @@ Partial Public Class Form1
                 mypick = Array.IndexOf(RoundNames, GetText.GetValue(myIndex))
                 TB_Temp.Text = RoundPick.GetValue(mypick)
                 RichTextBox1.Text = GetTextPick.GetValue(myIndex)
-                o = DateAndTime.Now
+                PickNumberStart = DateAndTime.Now
                 If GetTextPick.GetValue(myIndex) = 0 Then
                     DapiSpeak(GetText.GetValue(myIndex) & " Got it Spot On WTG !!", 5000)
                 Else
                     DapiSpeak(GetText.GetValue(myIndex) & " Was '" & RichTextBox1.Text & "' Away, with a guess of " & TB_Temp.Text, 5000)
                 End If
-                ai = DateAndTime.Now
-                Do Until ai.Subtract(o).TotalMilliseconds >= interval
-                    ai = DateAndTime.Now
+                PickNumberFinish = DateAndTime.Now
+                Do Until PickNumberFinish.Subtract(PickNumberStart).TotalMilliseconds >= interval
+                    PickNumberFinish = DateAndTime.Now
                 Loop
             End If
         Next
-        o = DateAndTime.Now
+        PickNumberStart = DateAndTime.Now
         DapiSpeak(" ++ End of List ++ ", 5000)
-        ai = DateAndTime.Now
-        Do Until ai.Subtract(o).TotalMilliseconds >= interval
-            ai = DateAndTime.Now
+        PickNumberFinish = DateAndTime.Now
+        Do Until PickNumberFinish.Subtract(PickNumberStart).TotalMilliseconds >= interval
+            PickNumberFinish = DateAndTime.Now
         Loop
         GB_TieBreaker.Enabled = True
     End Sub

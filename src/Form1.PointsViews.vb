@@ -10,20 +10,17 @@ Partial Public Class Form1
     ''' <summary>
     ''' These hold the start and end timestamps for the waits between spoken lines.
     ''' </summary>
-    Private t4 As DateTime
-    Private t2 As DateTime
-    Private t0 As DateTime
-    Private t6 As DateTime
-    Private t8 As DateTime
-    Private t10 As DateTime
-    Private t11 As DateTime
-    Private t12 As DateTime
-    Private t13 As DateTime
-    Private t5 As DateTime
-    Private t3 As DateTime
-    Private t1 As DateTime
-    Private t7 As DateTime
-    Private t9 As DateTime
+    Private RoundPointsStart As DateTime
+    Private AlphaOrderStart As DateTime
+    Private PointsOrderStart As DateTime
+    Private DayPointsStart As DateTime
+    Private MonthPointsStart As DateTime
+    Private AddedToMonth As DateTime
+    Private RoundPointsFinish As DateTime
+    Private AlphaOrderFinish As DateTime
+    Private PointsOrderFinish As DateTime
+    Private DayPointsFinish As DateTime
+    Private MonthPointsFinish As DateTime
 
 
     Private Sub CB_Pointsround_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_Pointsround.SelectedIndexChanged
@@ -131,7 +128,7 @@ Partial Public Class Form1
 
 
     Private Function say_roundpoints()
-        Dim time4 As TimeSpan
+        Dim TimeSpent As TimeSpan
         If Not DapiIsVZThere() Then
             MsgBox("VZones is not running")
             Exit Function
@@ -149,32 +146,32 @@ Partial Public Class Form1
             Exit Function
         End If
 
-        t4 = Now()
+        RoundPointsStart = Now()
         TextBox1.Text = CStr(RoundNumber)
         mystring = "Points For Round " & TextBox1.Text
         DapiSpeak(mystring, 5000)
-        t5 = Now()
-        time4 = t5.Subtract(t4)
-        ' Spins until interval milliseconds have passed since t4, timed from before DapiSpeak, so
-        ' lines start at least interval ms apart. No other form event runs until the whole list
-        ' has been spoken.
-        Do While time4.TotalMilliseconds < interval
-            t5 = Now()
-            time4 = t5.Subtract(t4)
+        RoundPointsFinish = Now()
+        TimeSpent = RoundPointsFinish.Subtract(RoundPointsStart)
+        ' Spins until interval milliseconds have passed since RoundPointsStart, timed from before
+        ' DapiSpeak, so lines start at least interval ms apart. No other form event runs until the
+        ' whole list has been spoken.
+        Do While TimeSpent.TotalMilliseconds < interval
+            RoundPointsFinish = Now()
+            TimeSpent = RoundPointsFinish.Subtract(RoundPointsStart)
         Loop
 
         ' Every line, including the last, must end in vbLf. Example: for "Ann 3" & vbLf & "Bob 2"
         ' & vbLf, pos=1 gives pos1=6, so "Ann 3" is spoken and pos becomes 7.
         Do While pos < Me.rtb_pointsround.TextLength
-            t4 = Now()
+            RoundPointsStart = Now()
             pos1 = InStr(pos, Me.rtb_pointsround.Text, vbLf)
             mystring = Mid(Me.rtb_pointsround.Text, pos, pos1 - pos)
             DapiSpeak(mystring, 5000)
-            t5 = Now()
-            time4 = t5.Subtract(t4)
-            Do While time4.TotalMilliseconds < interval
-                t5 = Now()
-                time4 = t5.Subtract(t4)
+            RoundPointsFinish = Now()
+            TimeSpent = RoundPointsFinish.Subtract(RoundPointsStart)
+            Do While TimeSpent.TotalMilliseconds < interval
+                RoundPointsFinish = Now()
+                TimeSpent = RoundPointsFinish.Subtract(RoundPointsStart)
             Loop
             pos = pos1 + 1
         Loop
@@ -192,17 +189,17 @@ Partial Public Class Form1
         word_totals = 0
         word_count = 0
 
-        t2 = Now()
-        Dim time2 As TimeSpan
+        AlphaOrderStart = Now()
+        Dim TimeSpent As TimeSpan
         Dim mystring As String
         mystring = "List Of Totals"
         DapiSpeak(mystring, 5000)
 
-        t3 = Now()
-        time2 = t3.Subtract(t2)
-        Do While time2.TotalMilliseconds < interval
-            t3 = Now()
-            time2 = t3.Subtract(t2)
+        AlphaOrderFinish = Now()
+        TimeSpent = AlphaOrderFinish.Subtract(AlphaOrderStart)
+        Do While TimeSpent.TotalMilliseconds < interval
+            AlphaOrderFinish = Now()
+            TimeSpent = AlphaOrderFinish.Subtract(AlphaOrderStart)
         Loop
 
         ' Names are read in the order of CB_AvieNames, not by points.
@@ -224,7 +221,7 @@ Partial Public Class Form1
             place = Array.IndexOf(myarround, CB_AvieNames.Items(i))
             If place > -1 Then
                 word_totals = myarround2.GetValue(place)
-                t2 = Now()
+                AlphaOrderStart = Now()
 
                 If word_count = 1 Then
                     If word_totals = 1 Then
@@ -244,11 +241,11 @@ Partial Public Class Form1
                     End If
                 End If
 
-                t3 = Now()
-                time2 = t3.Subtract(t2)
-                Do While time2.TotalMilliseconds < interval
-                    t3 = Now()
-                    time2 = t3.Subtract(t2)
+                AlphaOrderFinish = Now()
+                TimeSpent = AlphaOrderFinish.Subtract(AlphaOrderStart)
+                Do While TimeSpent.TotalMilliseconds < interval
+                    AlphaOrderFinish = Now()
+                    TimeSpent = AlphaOrderFinish.Subtract(AlphaOrderStart)
                 Loop
             End If
             i = i + 1
@@ -269,17 +266,17 @@ Partial Public Class Form1
         word_count = 0
 
 
-        t0 = Now()
-        Dim time0 As TimeSpan
+        PointsOrderStart = Now()
+        Dim TimeSpent As TimeSpan
         Dim mystring As String
         mystring = "List Of Totals"
         DapiSpeak(mystring, 5000)
 
-        t1 = Now()
-        time0 = t1.Subtract(t0)
-        Do While time0.TotalMilliseconds < interval
-            t1 = Now()
-            time0 = t1.Subtract(t0)
+        PointsOrderFinish = Now()
+        TimeSpent = PointsOrderFinish.Subtract(PointsOrderStart)
+        Do While TimeSpent.TotalMilliseconds < interval
+            PointsOrderFinish = Now()
+            TimeSpent = PointsOrderFinish.Subtract(PointsOrderStart)
         Loop
         'Take the Array And find the highest points number
         i = 0
@@ -307,7 +304,7 @@ Partial Public Class Form1
                         End If
                     Loop
                     word_totals = myarround2.GetValue(i)
-                    t0 = Now()
+                    PointsOrderStart = Now()
                     If word_count = 1 Then
                         If word_totals = 1 Then
                             mystring = myarround.GetValue(i) + " Sent in 1 Word for 1 Point"
@@ -325,11 +322,11 @@ Partial Public Class Form1
                             DapiSpeak(mystring, 5000)
                         End If
                     End If
-                    t1 = Now()
-                    time0 = t1.Subtract(t0)
-                    Do While time0.TotalMilliseconds < interval
-                        t1 = Now()
-                        time0 = t1.Subtract(t0)
+                    PointsOrderFinish = Now()
+                    TimeSpent = PointsOrderFinish.Subtract(PointsOrderStart)
+                    Do While TimeSpent.TotalMilliseconds < interval
+                        PointsOrderFinish = Now()
+                        TimeSpent = PointsOrderFinish.Subtract(PointsOrderStart)
                     Loop
                 End If
             End If
@@ -344,7 +341,7 @@ Partial Public Class Form1
 
 
     Private Function say_daypoints()
-        Dim time6 As TimeSpan
+        Dim TimeSpent As TimeSpan
         If Not DapiIsVZThere() Then
             MsgBox("VZones is not running")
             Exit Function
@@ -359,26 +356,26 @@ Partial Public Class Form1
         End If
         ' The tie breaker is enabled only once there are day points to read out.
         Me.Button_TieBreaker.Enabled = True
-        t6 = Now()
+        DayPointsStart = Now()
         mystring = "Points For Today"
         DapiSpeak(mystring, 5000)
-        t7 = Now()
-        time6 = t7.Subtract(t6)
-        Do While time6.TotalMilliseconds < interval
-            t7 = Now()
-            time6 = t7.Subtract(t6)
+        DayPointsFinish = Now()
+        TimeSpent = DayPointsFinish.Subtract(DayPointsStart)
+        Do While TimeSpent.TotalMilliseconds < interval
+            DayPointsFinish = Now()
+            TimeSpent = DayPointsFinish.Subtract(DayPointsStart)
         Loop
 
         Do While pos < Me.rtb_pointsday.TextLength
-            t6 = Now()
+            DayPointsStart = Now()
             pos1 = InStr(pos, Me.rtb_pointsday.Text, vbLf)
             mystring = Mid(Me.rtb_pointsday.Text, pos, pos1 - pos)
             DapiSpeak(mystring, 5000)
-            t7 = Now()
-            time6 = t7.Subtract(t6)
-            Do While time6.TotalMilliseconds < interval
-                t7 = Now()
-                time6 = t7.Subtract(t6)
+            DayPointsFinish = Now()
+            TimeSpent = DayPointsFinish.Subtract(DayPointsStart)
+            Do While TimeSpent.TotalMilliseconds < interval
+                DayPointsFinish = Now()
+                TimeSpent = DayPointsFinish.Subtract(DayPointsStart)
             Loop
             pos = pos1 + 1
         Loop
@@ -389,7 +386,7 @@ Partial Public Class Form1
 
 
     Private Function say_monthpoints()
-        Dim time8 As TimeSpan
+        Dim TimeSpent As TimeSpan
         If Not DapiIsVZThere() Then
             MsgBox("VZones is not running")
             Exit Function
@@ -402,26 +399,26 @@ Partial Public Class Form1
             MsgBox("Error, No Points to Say")
             Exit Function
         End If
-        t8 = Now()
+        MonthPointsStart = Now()
         mystring = "Total Points for this Month"
         DapiSpeak(mystring, 5000)
-        t9 = Now()
-        time8 = t9.Subtract(t8)
-        Do While time8.TotalMilliseconds < interval
-            t9 = Now()
-            time8 = t9.Subtract(t8)
+        MonthPointsFinish = Now()
+        TimeSpent = MonthPointsFinish.Subtract(MonthPointsStart)
+        Do While TimeSpent.TotalMilliseconds < interval
+            MonthPointsFinish = Now()
+            TimeSpent = MonthPointsFinish.Subtract(MonthPointsStart)
         Loop
 
         Do While pos < Me.rtb_pointsmonth.TextLength
-            t8 = Now()
+            MonthPointsStart = Now()
             pos1 = InStr(pos, Me.rtb_pointsmonth.Text, vbLf)
             mystring = Mid(Me.rtb_pointsmonth.Text, pos, pos1 - pos)
             DapiSpeak(mystring, 5000)
-            t9 = Now()
-            time8 = t9.Subtract(t8)
-            Do While time8.TotalMilliseconds < interval
-                t9 = Now()
-                time8 = t9.Subtract(t8)
+            MonthPointsFinish = Now()
+            TimeSpent = MonthPointsFinish.Subtract(MonthPointsStart)
+            Do While TimeSpent.TotalMilliseconds < interval
+                MonthPointsFinish = Now()
+                TimeSpent = MonthPointsFinish.Subtract(MonthPointsStart)
             Loop
             pos = pos1 + 1
         Loop
@@ -547,10 +544,10 @@ Partial Public Class Form1
         ' More than 3 characters counts as having points, the same rule the say routines use with
         ' < 4. The day text is logged with a timestamp before it is merged and cleared.
         If Me.rtb_pointsday.TextLength > 3 Then
-            t10 = Now()
+            AddedToMonth = Now()
             Me.RTB_weekbyweek.AppendText("=========Week by Week Points============")
             Me.RTB_weekbyweek.AppendText(vbCrLf)
-            Me.RTB_weekbyweek.AppendText("====== Added on " & t10 & " ======")
+            Me.RTB_weekbyweek.AppendText("====== Added on " & AddedToMonth & " ======")
             Me.RTB_weekbyweek.AppendText(vbCrLf)
             Me.RTB_weekbyweek.AppendText(Me.rtb_pointsday.Text)
         End If

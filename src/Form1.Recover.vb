@@ -9,18 +9,17 @@ Partial Public Class Form1
     ' Global array to hold Avie Names
     ' WHICH array to hold Avie Words
 
-    Dim n As DateTime
-    Dim v As DateTime
+    Dim PickReplyStart As DateTime
     Dim StartTime As DateTime
     Dim FinishTime As DateTime
     Dim LoopTime As DateTime
-    Dim l As DateTime
-    Dim af As DateTime
-    Dim m As DateTime
-    Dim ag As DateTime
-    Dim ah As DateTime
-    Dim o As DateTime
-    Dim ai As DateTime
+    Dim TimesUpStart As DateTime
+    Dim TimesUpFinish As DateTime
+    Dim TieAnnounceStart As DateTime
+    Dim TieAnnounceFinish As DateTime
+    Dim PickReplyFinish As DateTime
+    Dim PickNumberStart As DateTime
+    Dim PickNumberFinish As DateTime
 
     Private Sub Button_Recover_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Recover.Click
 
@@ -34,8 +33,6 @@ Partial Public Class Form1
         If File.Exists(recoverpath + "\SolvevioMain.hbu") Then
 
             Start()
-
-            v = Now()
 
             TextBox1.Text = RoundNumber ' needed cos it will be saved again 
             ' to retain the time to save in the information it is read below
