@@ -5,58 +5,58 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
     Private Function SayMacro(ByVal MacroNo As Integer)
         Dim Macrotext As String
-        Dim length As Integer
-        Dim NextCr As Integer
-        Dim A3 As System.TimeSpan
+        Dim linestart As Integer
+        Dim NextLf As Integer
+        Dim TimeSpent As System.TimeSpan
         If MacroArray.GetValue(MacroNo) <> Nothing Then
             Macrotext = CStr(MacroArray.GetValue(MacroNo))
             If DapiIsVZThere() = False Then
                 MsgBox("VZones is not running")
                 Exit Function
             End If
-            length = 1
-            NextCr = 2
-            ' NextCr starts at 2 only so the loop is entered. Each pass speaks up to the next LF
+            linestart = 1
+            NextLf = 2
+            ' NextLf starts at 2 only so the loop is entered. Each pass speaks up to the next LF
             ' and skips empty lines. The text after the last LF is spoken when no LF is left.
-            Do While length < Macrotext.Length + 1 And NextCr > 0
-                NextCr = InStr(length, Macrotext, vbLf)
-                If NextCr > 0 Then
-                    If NextCr - length > 0 Then
+            Do While linestart < Macrotext.Length + 1 And NextLf > 0
+                NextLf = InStr(linestart, Macrotext, vbLf)
+                If NextLf > 0 Then
+                    If NextLf - linestart > 0 Then
                         StartTime = Now
                         ' The line is whispered to the name in TextBox3 only when CheckBox1 is
                         ' checked and that box is not empty.
                         If CheckBox1.Checked = False Or TextBox3.TextLength < 1 Then
-                            DapiSpeak(Mid(Macrotext, length, NextCr - length), 60000)
+                            DapiSpeak(Mid(Macrotext, linestart, NextLf - linestart), 60000)
                         Else
-                            DapiESP(TextBox3.Text, Mid(Macrotext, length, NextCr - length), 60000)
+                            DapiESP(TextBox3.Text, Mid(Macrotext, linestart, NextLf - linestart), 60000)
                         End If
                         FinishTime = Now
-                        A3 = FinishTime.Subtract(StartTime)
+                        TimeSpent = FinishTime.Subtract(StartTime)
                         ' This busy-waits until interval ms have passed since this line's speech
                         ' began, so line starts are spaced at least that far apart and the form
                         ' does not respond meanwhile.
-                        Do While A3.TotalMilliseconds < interval
+                        Do While TimeSpent.TotalMilliseconds < interval
                             FinishTime = Now
-                            A3 = FinishTime.Subtract(StartTime)
+                            TimeSpent = FinishTime.Subtract(StartTime)
                         Loop
                     End If
                 Else
-                    If Mid(Macrotext, length, 1) <> vbLf Then
+                    If Mid(Macrotext, linestart, 1) <> vbLf Then
                         StartTime = Now
                         If CheckBox1.Checked = False Or TextBox3.TextLength < 1 Then
-                            DapiSpeak(Mid(Macrotext, length), 60000)
+                            DapiSpeak(Mid(Macrotext, linestart), 60000)
                         Else
-                            DapiESP(TextBox3.Text, Mid(Macrotext, length), 60000)
+                            DapiESP(TextBox3.Text, Mid(Macrotext, linestart), 60000)
                         End If
                         FinishTime = Now
-                        A3 = FinishTime.Subtract(StartTime)
-                        Do While A3.TotalMilliseconds < interval
+                        TimeSpent = FinishTime.Subtract(StartTime)
+                        Do While TimeSpent.TotalMilliseconds < interval
                             FinishTime = Now
-                            A3 = FinishTime.Subtract(StartTime)
+                            TimeSpent = FinishTime.Subtract(StartTime)
                         Loop
                     End If
                 End If
-                length = NextCr + 1
+                linestart = NextLf + 1
             Loop
         Else
             MsgBox("No Macro to Say")
@@ -95,9 +95,9 @@ Partial Public Class Form1
         Dim CountNo2 As Integer = 0
         Dim CountNo As String = "1"
         Dim newpos2 As Integer
-        Dim length As Integer = 1
+        Dim oldpos As Integer = 1
         Dim newpos As Integer
-        Dim lenght As Integer
+        Dim oldlength As Integer
         Dim current As System.IO.FileStream
         Dim currentr As System.IO.StreamReader
         Dim content As String
@@ -108,22 +108,22 @@ Partial Public Class Form1
         currentr.Close()
         current.Close()
         temp = "@~@" & CountNo & "@~@"
-        newpos = InStr(length, content, temp)
-        lenght = temp.Length
+        newpos = InStr(oldpos, content, temp)
+        oldlength = temp.Length
         Do While CountNo2 < MacroArray.Length
             ' The text between the marker just passed and the next index's marker is one macro.
-            ' lenght holds the length of the marker just passed, so both "@~@9@~@" (7 chars) and
+            ' oldlength holds the length of the marker just passed, so both "@~@9@~@" (7 chars) and
             ' "@~@10@~@" (8 chars) are skipped whole. The file needs a marker for every index up
             ' to MacroArray.Length; if one is missing, newpos is 0, the Mid length goes negative
             ' and Mid raises an exception.
-            MacroArray.SetValue(Mid(content, length + lenght, newpos - length - lenght), CountNo2)
+            MacroArray.SetValue(Mid(content, oldpos + oldlength, newpos - oldpos - oldlength), CountNo2)
             CountNo2 = CountNo2 + 1
             newpos2 = CountNo2 + 1
             CountNo = CStr(newpos2)
-            lenght = temp.Length
+            oldlength = temp.Length
             temp = "@~@" & CountNo & "@~@"
-            length = newpos
-            newpos = InStr(length, content, temp)
+            oldpos = newpos
+            newpos = InStr(oldpos, content, temp)
         Loop
         NumericUpDown2.Value = 1
         ' Buttons 1 to 8 use slots 1 to 8; slot 0 is saved and loaded but not shown here.
@@ -182,7 +182,7 @@ Partial Public Class Form1
         SetMacroToolTips()
     End Sub
     Private Sub Button_DP_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_DP.Click
-        Dim A3 As System.TimeSpan
+        Dim TimeSpent As System.TimeSpan
         Dim myrandom As System.Random
         Dim picked As Integer
         Dim currentday As Integer
@@ -215,10 +215,10 @@ Partial Public Class Form1
                 DapiSpeak(Appendtext, 5000)
                 stillgot = 1
                 FinishTime = Now
-                A3 = FinishTime.Subtract(StartTime)
-                Do While A3.TotalMilliseconds < interval
+                TimeSpent = FinishTime.Subtract(StartTime)
+                Do While TimeSpent.TotalMilliseconds < interval
                     FinishTime = Now
-                    A3 = FinishTime.Subtract(StartTime)
+                    TimeSpent = FinishTime.Subtract(StartTime)
                 Loop
             End If
         End If
@@ -244,10 +244,10 @@ Partial Public Class Form1
                 End If
             Loop
             FinishTime = Now
-            A3 = FinishTime.Subtract(StartTime)
-            Do While A3.TotalMilliseconds < interval
+            TimeSpent = FinishTime.Subtract(StartTime)
+            Do While TimeSpent.TotalMilliseconds < interval
                 FinishTime = Now
-                A3 = FinishTime.Subtract(StartTime)
+                TimeSpent = FinishTime.Subtract(StartTime)
             Loop
             TextBox1.Text = CStr(myarrday.GetValue(currentday))
             ' The winner goes in the first Nothing slot of AlreadyWon.
@@ -263,10 +263,10 @@ Partial Public Class Form1
         Dim Reset As Integer = 0
         Dim Check As Integer
         Dim Appendtext As String
-        Dim TorW(TB_letters.TextLength - 1) As String
+        Dim Letters(TB_letters.TextLength - 1) As String
         Do While Start < TB_letters.TextLength
             Appendtext = Char.ToLower(CChar(Mid(TB_letters.Text, Start + 1, 1)))
-            TorW.SetValue(Appendtext, Start)
+            Letters.SetValue(Appendtext, Start)
             Start = Start + 1
         Loop
         Start = 1
@@ -274,9 +274,9 @@ Partial Public Class Form1
         Do While Start < word.Length + 1
             ' Each matched letter clears one copy, so a word may use a letter only as often as the
             ' name has it. With letters "anna", "nan" passes and "nnn" fails.
-            Check = Array.IndexOf(TorW, Mid(word, Start, 1))
+            Check = Array.IndexOf(Letters, Mid(word, Start, 1))
             If Check > -1 Then
-                TorW.SetValue(Nothing, Check)
+                Letters.SetValue(Nothing, Check)
             Else
                 Reset = 1
                 Start = word.Length
@@ -304,18 +304,18 @@ Partial Public Class Form1
         End If
     End Function
     Private Function GetWordsFunction()
-        Dim Temp As String
-        Dim Timer As Integer
+        Dim AvieName As String
+        Dim Position As Integer
         If DapiIsVZThere() = False Then
             MsgBox("VZones is not running")
         Else
             RichTextBox1.Clear()
-            Dim MainLoop As Integer
-            Dim SubLoop As Integer
-            Dim today As Integer
-            Dim c As String
-            Dim Temp69 As Object = New String(vbNullChar, 32678)
-            RichTextBox1.Text = DapiGetText(CStr(Temp69), Len(Temp69), 5000)
+            Dim LineStart As Integer
+            Dim Colon As Integer
+            Dim Index As Integer
+            Dim Word As String
+            Dim Buffer As Object = New String(vbNullChar, 32678)
+            RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
             If RichTextBox1.TextLength < 5 Then
                 If MsgBox("DapiTimeOut - No Text Grabbed, Do you want to Try Again ?", vbYesNo) = MsgBoxResult.Yes Then
                     GetWordsFunction()
@@ -323,71 +323,71 @@ Partial Public Class Form1
             Else
                 ' Only whispers after the host's last "Starting New Round" line are read, so words
                 ' from earlier rounds still in the chat text are ignored. With no such line the
-                ' whole text is scanned. Timer stays one past each match so the next search moves
+                ' whole text is scanned. Position stays one past each match so the next search moves
                 ' forward.
-                MainLoop = InStr(1, RichTextBox1.Text, vbLf + hostname + ": Starting New Round")
-                Timer = MainLoop + 1
-                If MainLoop > 0 Then
-                    Do While MainLoop > 0
-                        MainLoop = InStr(Timer, RichTextBox1.Text, vbLf + hostname + ": Starting New Round")
-                        If MainLoop > 0 Then
-                            Timer = MainLoop + 1
+                LineStart = InStr(1, RichTextBox1.Text, vbLf + hostname + ": Starting New Round")
+                Position = LineStart + 1
+                If LineStart > 0 Then
+                    Do While LineStart > 0
+                        LineStart = InStr(Position, RichTextBox1.Text, vbLf + hostname + ": Starting New Round")
+                        If LineStart > 0 Then
+                            Position = LineStart + 1
                         End If
                     Loop
                 Else
-                    Timer = 1
+                    Position = 1
                 End If
-                Do While Timer < RichTextBox1.TextLength And Timer > 0
-                    MainLoop = InStr(Timer, RichTextBox1.Text, vbLf + "ESP from ")
-                    If MainLoop > 0 Then
-                        MainLoop = MainLoop + 1
-                        SubLoop = InStr(MainLoop, RichTextBox1.Text, ": ")
-                        If SubLoop < 1 Then
-                            SubLoop = RichTextBox1.TextLength
+                Do While Position < RichTextBox1.TextLength And Position > 0
+                    LineStart = InStr(Position, RichTextBox1.Text, vbLf + "ESP from ")
+                    If LineStart > 0 Then
+                        LineStart = LineStart + 1
+                        Colon = InStr(LineStart, RichTextBox1.Text, ": ")
+                        If Colon < 1 Then
+                            Colon = RichTextBox1.TextLength
                         End If
-                        ' MainLoop was moved past the LF, and 9 is the length of "ESP from ". For
-                        ' "\nESP from Bob: cat\n", Temp is "Bob" and c is "cat".
-                        Temp = Mid(RichTextBox1.Text, MainLoop + 9, SubLoop - MainLoop - 9)
-                        Timer = InStr(SubLoop, RichTextBox1.Text, vbLf)
+                        ' LineStart was moved past the LF, and 9 is the length of "ESP from ". For
+                        ' "\nESP from Bob: cat\n", AvieName is "Bob" and Word is "cat".
+                        AvieName = Mid(RichTextBox1.Text, LineStart + 9, Colon - LineStart - 9)
+                        Position = InStr(Colon, RichTextBox1.Text, vbLf)
                         ' The last line of the text may have no LF; its word runs to the end.
-                        If Timer < 1 Then Timer = RichTextBox1.TextLength + 1
-                        c = Mid(RichTextBox1.Text, SubLoop + 2, Timer - SubLoop - 2)
-                        If CheckWord(c) = True Then
+                        If Position < 1 Then Position = RichTextBox1.TextLength + 1
+                        Word = Mid(RichTextBox1.Text, Colon + 2, Position - Colon - 2)
+                        If CheckWord(Word) = True Then
                             ' A player is credited once per word, but different players can each
                             ' score the same word.
-                            If ListBox1.Items.IndexOf(UCase(c) + " Sent by " + Temp) = -1 Then
-                                ListBox1.Items.Add(UCase(c) + " Sent by " + Temp)
+                            If ListBox1.Items.IndexOf(UCase(Word) + " Sent by " + AvieName) = -1 Then
+                                ListBox1.Items.Add(UCase(Word) + " Sent by " + AvieName)
                                 ' AvieNames and AvieWords are parallel; a new player takes the
                                 ' first Nothing slot, and their words build up one per LF-ended
                                 ' line.
-                                today = Array.IndexOf(AvieNames, Temp)
-                                If today = -1 Then
-                                    today = Array.IndexOf(AvieNames, Nothing)
-                                    AvieNames.SetValue(Temp, today)
-                                    AvieWords.SetValue(c + vbLf, today)
-                                    CB_AvieNames.Items.Add(Temp)
+                                Index = Array.IndexOf(AvieNames, AvieName)
+                                If Index = -1 Then
+                                    Index = Array.IndexOf(AvieNames, Nothing)
+                                    AvieNames.SetValue(AvieName, Index)
+                                    AvieWords.SetValue(Word + vbLf, Index)
+                                    CB_AvieNames.Items.Add(AvieName)
                                 Else
-                                    AvieWords.SetValue(AvieWords.GetValue(today) + c + vbLf, today)
+                                    AvieWords.SetValue(AvieWords.GetValue(Index) + Word + vbLf, Index)
                                 End If
                                 ' myarround (names) and myarround2 (round scores) are parallel;
                                 ' each accepted word adds LetterScore of its length.
-                                today = Array.IndexOf(myarround, Temp)
-                                If today > -1 Then
-                                    myarround2.SetValue(myarround2.GetValue(today) + LetterScore(c.Length), today)
+                                Index = Array.IndexOf(myarround, AvieName)
+                                If Index > -1 Then
+                                    myarround2.SetValue(myarround2.GetValue(Index) + LetterScore(Word.Length), Index)
                                 Else
-                                    today = Array.IndexOf(myarround, Nothing)
-                                    myarround.SetValue(Temp, today)
-                                    myarround2.SetValue(LetterScore(c.Length), today)
+                                    Index = Array.IndexOf(myarround, Nothing)
+                                    myarround.SetValue(AvieName, Index)
+                                    myarround2.SetValue(LetterScore(Word.Length), Index)
                                 End If
                             End If
                         End If
                     Else
-                        Timer = 0
+                        Position = 0
                     End If
                 Loop
             End If
         End If
-        Timer = 0
+        Position = 0
         ReSort_Points()
         RunBackUp()
     End Function
@@ -411,27 +411,27 @@ Partial Public Class Form1
     End Sub
     Private Sub MI_ListAllWords_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_ListAllWords.Click
         Dim current As Integer
-        Dim A3 As System.TimeSpan
+        Dim TimeSpent As System.TimeSpan
         Dim l As String
         current = 0
         StartTime = Now
         l = "List Of Words Sent In"
         DapiSpeak(l, 5000)
         FinishTime = Now
-        A3 = FinishTime.Subtract(StartTime)
-        Do While A3.TotalMilliseconds < interval
+        TimeSpent = FinishTime.Subtract(StartTime)
+        Do While TimeSpent.TotalMilliseconds < interval
             FinishTime = Now
-            A3 = FinishTime.Subtract(StartTime)
+            TimeSpent = FinishTime.Subtract(StartTime)
         Loop
         Do While current < ListBox1.Items.Count
             StartTime = Now
             l = CStr(ListBox1.Items(current))
             DapiSpeak(l, 5000)
             FinishTime = Now
-            A3 = FinishTime.Subtract(StartTime)
-            Do While A3.TotalMilliseconds < interval
+            TimeSpent = FinishTime.Subtract(StartTime)
+            Do While TimeSpent.TotalMilliseconds < interval
                 FinishTime = Now
-                A3 = FinishTime.Subtract(StartTime)
+                TimeSpent = FinishTime.Subtract(StartTime)
             Loop
             current = current + 1
         Loop
@@ -461,7 +461,7 @@ Partial Public Class Form1
     End Function
     Private Sub Button_nextRound_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_nextRound.Click
         Dim appendtext As String
-        Dim raw, valid As Integer
+        Dim space, wordstart As Integer
         If RunScores = 0 Then
             If MsgBox("You have not run scores, do you wish to continue ?", vbYesNo) = MsgBoxResult.Yes Then
                 RunScores = 1
@@ -482,18 +482,18 @@ Partial Public Class Form1
             CB_NameLetters.Enabled = False
             TB_letters.Text = Removepunctuation(CB_NameLetters.Text)
             ListBox2.Items.Clear()
-            valid = 1
-            raw = 1
+            wordstart = 1
+            space = 1
             ' ListBox2 gets each space-separated word of the name in lower case, e.g. "Big Red"
             ' gives "big" and "red".
-            Do While valid <= CB_NameLetters.Text.Length And raw > 0
-                raw = InStr(valid, CB_NameLetters.Text, " ")
-                If raw > 0 Then
-                    ListBox2.Items.Add(LCase(Mid(CB_NameLetters.Text, valid, raw - valid)))
+            Do While wordstart <= CB_NameLetters.Text.Length And space > 0
+                space = InStr(wordstart, CB_NameLetters.Text, " ")
+                If space > 0 Then
+                    ListBox2.Items.Add(LCase(Mid(CB_NameLetters.Text, wordstart, space - wordstart)))
                 Else
-                    ListBox2.Items.Add(LCase(Mid(CB_NameLetters.Text, valid)))
+                    ListBox2.Items.Add(LCase(Mid(CB_NameLetters.Text, wordstart)))
                 End If
-                valid = raw + 1
+                wordstart = space + 1
             Loop
             Button_nextRound.Enabled = False
             Button_ListWords.Enabled = False
@@ -527,87 +527,87 @@ Partial Public Class Form1
         End If
     End Sub
     Private Function Start()
-        Dim A3 As System.TimeSpan
+        Dim TimeSpent As System.TimeSpan
         Dim Appendtext As String
-        Dim length As Integer
-        Dim Probe As Integer
-        Dim MainLoop1 As Integer
-        Dim HS2 As Integer
-        Dim MainLoop2 As Integer
+        Dim Failed As Integer
+        Dim Banner As Integer
+        Dim Found As Integer
+        Dim NextBanner As Integer
+        Dim LineStart As Integer
         If DapiIsVZThere() = False Then
             MsgBox("VZones is not running")
             Exit Function
         End If
-        length = 0
+        Failed = 0
         Appendtext = " * Solvevio by Fenbedex " & version_no & " * "
         DapiSpeak(Appendtext, 5000)
         StartTime = Now
         LoopTime = Now
-        A3 = LoopTime.Subtract(StartTime)
+        TimeSpent = LoopTime.Subtract(StartTime)
         ' The one-second wait gives the spoken banner time to reach the chat text before it is
         ' read.
-        Do While A3.TotalSeconds < 1
+        Do While TimeSpent.TotalSeconds < 1
             LoopTime = Now
-            A3 = LoopTime.Subtract(StartTime)
+            TimeSpent = LoopTime.Subtract(StartTime)
         Loop
         StartTime = Now
         LoopTime = Now
-        A3 = LoopTime.Subtract(StartTime)
-        ' The loop only runs while hostname is still "Unknown". length = 1 marks failure: the game
+        TimeSpent = LoopTime.Subtract(StartTime)
+        ' The loop only runs while hostname is still "Unknown". Failed = 1 marks failure: the game
         ' stopped or 10 seconds passed.
-        Do While (hostname = "Unknown") And (length = 0) And A3.TotalSeconds < 10
+        Do While (hostname = "Unknown") And (Failed = 0) And TimeSpent.TotalSeconds < 10
             RichTextBox1.Clear()
-            Dim Temp69 As Object = New String(vbNullChar, 32678)
-            RichTextBox1.Text = DapiGetText(CStr(Temp69), Len(Temp69), 5000)
-            Do While RichTextBox1.TextLength < 5 And length = 0
+            Dim Buffer As Object = New String(vbNullChar, 32678)
+            RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
+            Do While RichTextBox1.TextLength < 5 And Failed = 0
                 If DapiIsVZThere() = False Then
                     MsgBox("VZones is not running")
-                    length = 1
+                    Failed = 1
                 Else
-                    RichTextBox1.Text = DapiGetText(CStr(Temp69), Len(Temp69), 5000)
+                    RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
                 End If
                 LoopTime = Now
-                A3 = LoopTime.Subtract(StartTime)
-                If A3.TotalSeconds > 10 Then
-                    length = 1
+                TimeSpent = LoopTime.Subtract(StartTime)
+                If TimeSpent.TotalSeconds > 10 Then
+                    Failed = 1
                 End If
             Loop
-            If length = 0 Then
+            If Failed = 0 Then
                 ' The last copy of the banner is taken, so banners left over from earlier starts
                 ' are skipped.
-                Probe = InStr(1, RichTextBox1.Text, " * Solvevio by Fenbedex " & version_no & " * ")
-                If Probe > 0 Then
-                    MainLoop2 = 0
-                    HS2 = 1
-                    Do While HS2 > 0
-                        HS2 = InStr(Probe + 1, RichTextBox1.Text, " * Solvevio by Fenbedex " & version_no & " * ")
-                        If HS2 > 0 Then
-                            MainLoop2 = Probe
-                            Probe = HS2
+                Banner = InStr(1, RichTextBox1.Text, " * Solvevio by Fenbedex " & version_no & " * ")
+                If Banner > 0 Then
+                    LineStart = 0
+                    NextBanner = 1
+                    Do While NextBanner > 0
+                        NextBanner = InStr(Banner + 1, RichTextBox1.Text, " * Solvevio by Fenbedex " & version_no & " * ")
+                        If NextBanner > 0 Then
+                            LineStart = Banner
+                            Banner = NextBanner
                         End If
                     Loop
-                    MainLoop1 = MainLoop2
-                    ' MainLoop2 ends on the last LF before the latest banner, which is where that
+                    Found = LineStart
+                    ' LineStart ends on the last LF before the latest banner, which is where that
                     ' chat line begins.
-                    Do While MainLoop1 < Probe
-                        MainLoop1 = InStr(MainLoop2 + 1, RichTextBox1.Text, vbLf)
+                    Do While Found < Banner
+                        Found = InStr(LineStart + 1, RichTextBox1.Text, vbLf)
                         ' No LF after the banner: its line is the last, so the search ends.
-                        If MainLoop1 < 1 Then MainLoop1 = RichTextBox1.TextLength + 1
-                        If MainLoop1 < Probe Then
-                            MainLoop2 = MainLoop1
+                        If Found < 1 Then Found = RichTextBox1.TextLength + 1
+                        If Found < Banner Then
+                            LineStart = Found
                         End If
                     Loop
-                    MainLoop1 = InStr(MainLoop2 + 1, RichTextBox1.Text, ": ")
+                    Found = InStr(LineStart + 1, RichTextBox1.Text, ": ")
                     ' The host name is the text from after that LF, or from the start of the text
                     ' when the banner's line is the first, up to the first ": ". For
                     ' "\nHost: * banner *" it is "Host".
-                    hostname = Mid(RichTextBox1.Text, MainLoop2 + 1, MainLoop1 - MainLoop2 - 1)
+                    hostname = Mid(RichTextBox1.Text, LineStart + 1, Found - LineStart - 1)
                 End If
             End If
             LoopTime = Now
-            A3 = LoopTime.Subtract(StartTime)
+            TimeSpent = LoopTime.Subtract(StartTime)
         Loop
-        If length = 0 And hostname <> "Unknown" Then
+        If Failed = 0 And hostname <> "Unknown" Then
             Appendtext = "Your Host is " & hostname
             DapiSpeak(Appendtext, 5000)
             Button_Start.Enabled = False
