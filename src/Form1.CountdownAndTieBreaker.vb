@@ -29,7 +29,7 @@ Partial Public Class Form1
             ' If VZones is not running, the timer stays off and the button reads "Resume
             ' CountDown", which is the only way the pause handler will restart it.
             If DapiIsVZThere() = False Then
-                MsgBox("VZones is not running" & Chr(10) & "Countdown Paused")
+                MsgBox("VZones is not running" & vbLf & "Countdown Paused")
                 Button_pausecountdown.Text = "Resume CountDown"
             Else
 
@@ -226,7 +226,7 @@ Partial Public Class Form1
             ' separated by line feeds.
             searchindex = Array.IndexOf(AvieNames, myname)
             myname = AvieWords.GetValue(searchindex)
-            myindex = InStr(myname, Chr(10) & myword & Chr(10), CompareMethod.Text)
+            myindex = InStr(myname, vbLf & myword & vbLf, CompareMethod.Text)
 
             If myindex > 0 Then
                 If myname.Length > myword.Length + 1 Then
@@ -238,7 +238,7 @@ Partial Public Class Form1
                     AvieWords.SetValue(Mid(myname, 1, myindex), searchindex)
                 End If
             Else
-                If InStr(myname, myword & Chr(10), CompareMethod.Text) = 1 Then
+                If InStr(myname, myword & vbLf, CompareMethod.Text) = 1 Then
                     If myname.Length > myword.Length + 2 Then
                         AvieWords.SetValue(Mid(myname, myword.Length + 2), searchindex)
                     Else
@@ -253,7 +253,7 @@ Partial Public Class Form1
 
     Private Sub Button_TieBreaker_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_TieBreaker.Click
         Dim myTBnr As Integer
-        Dim myname As String
+        Dim mypoints As String
         Button_TieBreaker.Enabled = False
         GB_TieBreaker.BringToFront()
         GB_TieBreaker.Enabled = True
@@ -271,10 +271,10 @@ Partial Public Class Form1
 
         For myTBnr = 0 To TBArray(TBAN).Length - 1
             If TBArray(TBAN).GetValue(myTBnr) <> Nothing Then
-                myname = TBArray2(TBAN).GetValue(myTBnr)
+                mypoints = TBArray2(TBAN).GetValue(myTBnr)
                 ' The item text format is matched again when picks are read, so the two must stay
                 ' the same.
-                CheckedListBox1.Items.Add(myname & " - " & TBArray(TBAN).GetValue(myTBnr))
+                CheckedListBox1.Items.Add(mypoints & " - " & TBArray(TBAN).GetValue(myTBnr))
 
             End If
         Next
@@ -323,32 +323,32 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button_GetNumbers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_GetNumbers.Click
-        Dim myname, myword, mynumber As String
-        Dim mynumbernr, searchindex, myempty, myestart, myestop, myestart3, mystop2, overlaped As Integer
+        Dim myname, mypoints, mynumber As String
+        Dim mynumbernr, searchindex, mayanswer, myestart, myestop, mycolon, listindex, position As Integer
 
         GB_TieBreaker.Enabled = False
         Array.Clear(GetText, 0, GetText.Length)
         Array.Clear(GetTextPick, 0, GetTextPick.Length)
         ' The buffer is 32678 null characters with a 1500 ms wait. A reply under 5 characters is
         ' treated as a timeout.
-        RichTextBox1.Text = DapiGetText(New String(Chr(0), 32678), Len(New String(Chr(0), 32678)), 1500)
+        RichTextBox1.Text = DapiGetText(New String(vbNullChar, 32678), Len(New String(vbNullChar, 32678)), 1500)
         If RichTextBox1.TextLength < 5 Then
             MsgBox("DapiTimeOut... Please Try again")
             GB_TieBreaker.Enabled = True
             Exit Sub
         End If
 
-        overlaped = 1
+        position = 1
         ' Several prompts may be in the chat text. This loop moves to the last one, so only ESPs
         ' sent after the latest prompt are read. myestart ends just past its leading line feed.
-        myestop = InStr(overlaped, RichTextBox1.Text, Chr(10) & hostname & ": Please ESP " & hostname & " a Number from 1 to 100 now")
+        myestop = InStr(position, RichTextBox1.Text, vbLf & hostname & ": Please ESP " & hostname & " a Number from 1 to 100 now")
         myestart = myestop + 1
         If myestop > 0 Then
             'If overlap then we need to find the end point off all the Please ESP 
 
             Do Until myestop = 0
-                overlaped = myestart
-                myestop = InStr(overlaped, RichTextBox1.Text, Chr(10) & hostname & ": Please ESP " & hostname & " a Number from 1 to 100 now")
+                position = myestart
+                myestop = InStr(position, RichTextBox1.Text, vbLf & hostname & ": Please ESP " & hostname & " a Number from 1 to 100 now")
                 If myestop > 0 Then myestart = myestop + 1
             Loop
         Else
@@ -357,20 +357,20 @@ Partial Public Class Form1
         End If
 
         Do Until myestart >= RichTextBox1.TextLength Or myestart <= 0
-            myestop = InStr(myestart, RichTextBox1.Text, Chr(10) & "ESP from ")
+            myestop = InStr(myestart, RichTextBox1.Text, vbLf & "ESP from ")
             If myestop > 0 Then
                 ' The +1 skips the line feed, and the +9 below skips "ESP from ".
                 myestop = myestop + 1
-                myestart3 = InStr(myestop, RichTextBox1.Text, ": ")
-                If myestart3 < 1 Then myestart3 = RichTextBox1.TextLength
-                myname = Mid(RichTextBox1.Text, myestop + 9, myestart3 - myestop - 9)
+                mycolon = InStr(myestop, RichTextBox1.Text, ": ")
+                If mycolon < 1 Then mycolon = RichTextBox1.TextLength
+                myname = Mid(RichTextBox1.Text, myestop + 9, mycolon - myestop - 9)
 
-                myestart = InStr(myestart3, RichTextBox1.Text, Chr(10))
+                myestart = InStr(mycolon, RichTextBox1.Text, vbLf)
                 If myestart < 1 Then myestart = RichTextBox1.TextLength + 1
 
                 ' The number is the text between ": " and the next line feed, or the end of the
                 ' text on its last line.
-                mynumber = Mid(RichTextBox1.Text, myestart3 + 2, myestart - myestart3 - 2)
+                mynumber = Mid(RichTextBox1.Text, mycolon + 2, myestart - mycolon - 2)
                 mynumbernr = MakeNumber(mynumber)
                 ' Only 1 to 100 is accepted. A later ESP from the same name overwrites the earlier
                 ' number, because each name has only one slot in GetText.
@@ -391,35 +391,35 @@ Partial Public Class Form1
         Do Until searchindex >= GetText.Length
             If GetText.GetValue(searchindex) <> Nothing Then
                 myname = GetText.GetValue(searchindex)
-                myempty = 0
+                mayanswer = 0
 
                 ' A sender only counts if their list entry is checked. When nothing is checked,
                 ' everyone who sent a number counts.
                 If Array.IndexOf(TBArray(TBAN), myname) > -1 Then
-                    mystop2 = Array.IndexOf(TBArray(TBAN), myname)
-                    myword = TBArray2(TBAN).GetValue(mystop2)
+                    listindex = Array.IndexOf(TBArray(TBAN), myname)
+                    mypoints = TBArray2(TBAN).GetValue(listindex)
 
                     ' This rebuilds the item text in the same "TBArray2 - TBArray" form used when
                     ' the list was filled, so IndexOf can find it.
-                    mystop2 = CheckedListBox1.Items.IndexOf(myword & " - " & TBArray(TBAN).GetValue(mystop2))
-                    If CheckedListBox1.GetItemCheckState(mystop2) = CheckState.Checked Then myempty = 1
+                    listindex = CheckedListBox1.Items.IndexOf(mypoints & " - " & TBArray(TBAN).GetValue(listindex))
+                    If CheckedListBox1.GetItemCheckState(listindex) = CheckState.Checked Then mayanswer = 1
                 End If
-                If CheckedListBox1.CheckedItems.Count = 0 Then myempty = 1
+                If CheckedListBox1.CheckedItems.Count = 0 Then mayanswer = 1
 
-                If myempty = 1 Then
+                If mayanswer = 1 Then
 
-                    overlaped = Array.IndexOf(RoundNames, myname)
+                    position = Array.IndexOf(RoundNames, myname)
                     RichTextBox1.Text = GetTextPick.GetValue(searchindex)
-                    If overlaped > -1 Then
+                    If position > -1 Then
                         ' A player with an accepted pick may change it, but only to a number no
                         ' one else holds. Each number belongs to at most one player.
-                        If GetTextPick.GetValue(searchindex) <> RoundPick.GetValue(overlaped) Then
+                        If GetTextPick.GetValue(searchindex) <> RoundPick.GetValue(position) Then
                             PickReplyStart = DateAndTime.Now
                             If Array.IndexOf(RoundPick, GetTextPick.GetValue(searchindex)) > -1 Then
-                                TB_Temp.Text = RoundPick.GetValue(overlaped)
+                                TB_Temp.Text = RoundPick.GetValue(position)
                                 DapiESP(myname, "Your New Pick of " & RichTextBox1.Text & " Has Already been sent in, Your Number is still " & TB_Temp.Text, 5000)
                             Else
-                                RoundPick.SetValue(GetTextPick.GetValue(searchindex), overlaped)
+                                RoundPick.SetValue(GetTextPick.GetValue(searchindex), position)
                                 DapiESP(myname, "Your Pick has been change to " & RichTextBox1.Text, 5000)
                             End If
                             PickReplyFinish = DateAndTime.Now
@@ -434,9 +434,9 @@ Partial Public Class Form1
                         If Array.IndexOf(RoundPick, GetTextPick.GetValue(searchindex)) > -1 Then
                             DapiESP(myname, "Your Pick of " & RichTextBox1.Text & " Has Already been sent in, Please pick again", 5000)
                         Else
-                            overlaped = Array.IndexOf(RoundNames, Nothing)
-                            RoundPick.SetValue(GetTextPick.GetValue(searchindex), overlaped)
-                            RoundNames.SetValue(myname, overlaped)
+                            position = Array.IndexOf(RoundNames, Nothing)
+                            RoundPick.SetValue(GetTextPick.GetValue(searchindex), position)
+                            RoundNames.SetValue(myname, position)
                             DapiESP(myname, "Your Pick of " & RichTextBox1.Text & " Has been Accepted", 5000)
 
                         End If
@@ -459,7 +459,7 @@ Partial Public Class Form1
                 myname = RoundNames.GetValue(searchindex)
                 RTB_TieBreaker.AppendText(myname & " - ")
                 RTB_TieBreaker.AppendText(RoundPick.GetValue(searchindex))
-                RTB_TieBreaker.AppendText(Chr(13) & Chr(10))
+                RTB_TieBreaker.AppendText(vbCrLf)
             End If
             searchindex = searchindex + 1
         Loop
