@@ -178,7 +178,7 @@ Partial Public Class Form1
         ' The text being edited is stored in slot NumericUpDown2.Value, then every slot is
         ' rewritten to the file.
         MacroArray.SetValue(RichTextBox2.Text, NoMacro)
-        SaveMacrostofile(CStr(recoverpath + "\SolvevioMacro.file"))
+        SaveMacrostofile(recoverpath + "\SolvevioMacro.file")
         SetMacroToolTips()
     End Sub
     Private Sub Button_DP_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_DP.Click
@@ -314,8 +314,8 @@ Partial Public Class Form1
             Dim Colon As Integer
             Dim Index As Integer
             Dim Word As String
-            Dim Buffer As Object = New String(vbNullChar, 32678)
-            RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
+            Dim Buffer As String = New String(vbNullChar, 32678)
+            RichTextBox1.Text = DapiGetText(Buffer, Len(Buffer), 5000)
             If RichTextBox1.TextLength < 5 Then
                 If MsgBox("DapiTimeOut - No Text Grabbed, Do you want to Try Again ?", vbYesNo) = MsgBoxResult.Yes Then
                     GetWordsFunction()
@@ -557,14 +557,14 @@ Partial Public Class Form1
         ' stopped or 10 seconds passed.
         Do While (hostname = "Unknown") And (Failed = 0) And TimeSpent.TotalSeconds < 10
             RichTextBox1.Clear()
-            Dim Buffer As Object = New String(vbNullChar, 32678)
-            RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
+            Dim Buffer As String = New String(vbNullChar, 32678)
+            RichTextBox1.Text = DapiGetText(Buffer, Len(Buffer), 5000)
             Do While RichTextBox1.TextLength < 5 And Failed = 0
                 If DapiIsVZThere() = False Then
                     MsgBox("VZones is not running")
                     Failed = 1
                 Else
-                    RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
+                    RichTextBox1.Text = DapiGetText(Buffer, Len(Buffer), 5000)
                 End If
                 LoopTime = Now
                 TimeSpent = LoopTime.Subtract(StartTime)

@@ -26,9 +26,9 @@ Partial Public Class Form1
         Dim p1 As Integer
         Dim p2 As Integer
         Dim p3 As Integer
-        Dim st2 As String
+        Dim words As String
         Dim wd As String
-        Dim avbgs As Integer
+        Dim item As Integer
 
         If File.Exists(recoverpath + "\SolvevioMain.hbu") Then
 
@@ -103,10 +103,10 @@ Partial Public Class Form1
             End If
 
             'load the AviesNames and words to say fro debug put words at end
-            For avbgs = 0 To (ListBox1.Items.Count - 1)
-                wd = CType(ListBox1.Items(avbgs), String)
+            For item = 0 To (ListBox1.Items.Count - 1)
+                wd = ListBox1.Items(item)
                 p1 = InStr(wd, " Sent by ")
-                st2 = Mid(wd, 1, p1 - 1)
+                words = Mid(wd, 1, p1 - 1)
                 ' " Sent by " is 9 characters, so the name starts at p1 + 9. For "cat dog Sent by
                 ' X", p1 is 8, the words are "cat dog" and the name is "X". Every word line must
                 ' contain " Sent by " for this split to work.
@@ -120,13 +120,13 @@ Partial Public Class Form1
                     AvieNames.SetValue(wd, p3)
                     ' Each word line is stored with a trailing vbLf, so later lines for the same
                     ' name append one per line.
-                    AvieWords.SetValue(st2 & vbLf, p3)
+                    AvieWords.SetValue(words & vbLf, p3)
                     CB_AvieNames.Items.Add(wd)
                 Else
                     ' avie exists add words
-                    AvieWords.SetValue(AvieWords.GetValue(p3) + st2 + vbLf, p3)
+                    AvieWords.SetValue(AvieWords.GetValue(p3) + words + vbLf, p3)
                 End If
-            Next avbgs
+            Next item
 
             'readout Round number 
             Label_RoundNumber.Text = "Round Number = " & RoundNumber.ToString

@@ -17,9 +17,7 @@ Partial Public Class Form1
 
         Me.Text = Me.Text & " " & version_no
 
-        Dim sr As String
-        sr = "FenbedexSolvevio"
-        DapiStart(sr)
+        DapiStart("FenbedexSolvevio")
 
         Dim objReader As TextReader
 

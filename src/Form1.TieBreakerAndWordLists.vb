@@ -378,13 +378,13 @@ Partial Public Class Form1
     ''' Length 3 to 4 scores 2, length 5 to 6 scores 3, and 7 or more scores 4. Anything shorter,
     ''' including 0, scores 1.
     ''' </summary>
-    Private Function LetterScore(ByVal playerword As Integer)
+    Private Function LetterScore(ByVal wordlength As Integer)
 
-        If playerword = 3 Or playerword = 4 Then
+        If wordlength = 3 Or wordlength = 4 Then
             LetterScore = 2
-        ElseIf playerword = 5 Or playerword = 6 Then
+        ElseIf wordlength = 5 Or wordlength = 6 Then
             LetterScore = 3
-        ElseIf playerword > 6 Then
+        ElseIf wordlength > 6 Then
             LetterScore = 4
         Else
             LetterScore = 1
@@ -510,7 +510,6 @@ Partial Public Class Form1
 
         Dim VBC As Integer
         Dim SecondVBC As Integer
-        Dim FirstVBC As Integer = 0
 
         Dim OpenFileDialog1 As New OpenFileDialog
         OpenFileDialog1.DefaultExt = "*.txt"
