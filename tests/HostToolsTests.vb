@@ -1,4 +1,4 @@
-''' <summary>Jobs 19 to 23: macros, settings, the tie breaker and Recover.</summary>
+''' <summary>Macros, settings, the tie breaker and Recover.</summary>
 Public Class HostToolsTests
 
     ''' <summary>Edits macro number to the text and saves, through the Edit Macros box.</summary>

@@ -1,4 +1,4 @@
-''' <summary>Jobs 12 to 18: the points views, Say, Add, Update, Add to Month, Save and Load, and DP Draw.</summary>
+''' <summary>The points views, Say, Add, Update, Add to Month, Save and Load, and DP Draw.</summary>
 Public Class PointsTests
 
     <Fact>

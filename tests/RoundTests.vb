@@ -1,4 +1,4 @@
-''' <summary>Jobs 2 to 11 and 24: hosting a round, from Start to the word lists, and Exit.</summary>
+''' <summary>Hosting a round, from Start to the word lists, and Exit.</summary>
 Public Class RoundTests
 
     <Fact>
