@@ -466,8 +466,8 @@ Partial Public Class Form1
 
         If MsgBox("Are You Sure you want to Move the Points to the Daily Total ?", vbYesNo) <> vbYes Then Exit Function
 
-        Dim POINTS3 As Integer
-        Dim POINTS4 As Integer
+        Dim Points As Integer
+        Dim HeldPoints As Integer
 
         Dim i, j As Integer
         i = 0
@@ -483,17 +483,17 @@ Partial Public Class Form1
             If Me.tb_pointsmanual.Text <> "" Then
                 j = Array.IndexOf(myarrday, Me.tb_pointsmanual.Text)
                 If j > -1 Then
-                    POINTS3 = myarround2.GetValue(i)
-                    POINTS4 = myarrday2.GetValue(j)
-                    POINTS3 = POINTS3 + POINTS4
-                    myarrday2.SetValue(POINTS3, j)
+                    Points = myarround2.GetValue(i)
+                    HeldPoints = myarrday2.GetValue(j)
+                    Points = Points + HeldPoints
+                    myarrday2.SetValue(Points, j)
                 Else
                     ' A new name takes the first Nothing slot in myarrday. Only Nothing counts as
                     ' free here, so there must be one, or j is -1 and SetValue throws.
                     j = Array.IndexOf(myarrday, Nothing)
                     myarrday.SetValue(Me.tb_pointsmanual.Text, j)
-                    POINTS3 = myarround2.GetValue(i)
-                    myarrday2.SetValue(POINTS3, j)
+                    Points = myarround2.GetValue(i)
+                    myarrday2.SetValue(Points, j)
                 End If
             End If
             i = i + 1
@@ -511,8 +511,8 @@ Partial Public Class Form1
     ''' arrays, so calling it twice adds the round twice.
     ''' </summary>
     Private Function roundtoday2()
-        Dim POINTS3 As Integer
-        Dim POINTS4 As Integer
+        Dim Points As Integer
+        Dim HeldPoints As Integer
         Dim i, j As Integer
         i = 0
         Do While i < myarround.Length
@@ -521,15 +521,15 @@ Partial Public Class Form1
             If Me.tb_pointsmanual.Text <> "" Then
                 j = Array.IndexOf(myarrday, Me.tb_pointsmanual.Text)
                 If j > -1 Then
-                    POINTS3 = myarround2.GetValue(i)
-                    POINTS4 = myarrday2.GetValue(j)
-                    POINTS3 = POINTS3 + POINTS4
-                    myarrday2.SetValue(POINTS3, j)
+                    Points = myarround2.GetValue(i)
+                    HeldPoints = myarrday2.GetValue(j)
+                    Points = Points + HeldPoints
+                    myarrday2.SetValue(Points, j)
                 Else
                     j = Array.IndexOf(myarrday, Nothing)
                     myarrday.SetValue(Me.tb_pointsmanual.Text, j)
-                    POINTS3 = myarround2.GetValue(i)
-                    myarrday2.SetValue(POINTS3, j)
+                    Points = myarround2.GetValue(i)
+                    myarrday2.SetValue(Points, j)
                 End If
             End If
             i = i + 1
@@ -553,8 +553,8 @@ Partial Public Class Form1
         End If
 
 
-        Dim POINTS3 As Integer
-        Dim POINTS4 As Integer
+        Dim Points As Integer
+        Dim HeldPoints As Integer
         Dim i, j As Integer
         i = 0
         Do While i < myarrday.Length
@@ -565,15 +565,15 @@ Partial Public Class Form1
                 ' myarrmonth for each new name.
                 j = Array.IndexOf(myarrmonth, Me.tb_pointsmanual.Text)
                 If j > -1 Then
-                    POINTS3 = myarrday2.GetValue(i)
-                    POINTS4 = myarrmonth2.GetValue(j)
-                    POINTS3 = POINTS3 + POINTS4
-                    myarrmonth2.SetValue(POINTS3, j)
+                    Points = myarrday2.GetValue(i)
+                    HeldPoints = myarrmonth2.GetValue(j)
+                    Points = Points + HeldPoints
+                    myarrmonth2.SetValue(Points, j)
                 Else
                     j = Array.IndexOf(myarrmonth, Nothing)
                     myarrmonth.SetValue(Me.tb_pointsmanual.Text, j)
-                    POINTS3 = myarrday2.GetValue(i)
-                    myarrmonth2.SetValue(POINTS3, j)
+                    Points = myarrday2.GetValue(i)
+                    myarrmonth2.SetValue(Points, j)
                 End If
             End If
             i = i + 1

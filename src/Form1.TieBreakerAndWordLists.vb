@@ -551,7 +551,7 @@ Partial Public Class Form1
         Dim Words As String
         Dim Say As String
         Dim IndexnoInAvieList As Integer = 0
-        Dim NewLineNumber As Integer = 0
+        Dim NewLinePos As Integer = 0
         Dim StartLine As Integer = 0
 
         Dim Pt1 As Date
@@ -575,17 +575,17 @@ Partial Public Class Form1
             Words = AvieWords.GetValue(IndexnoInAvieList)
 
             Say = (CB_AvieNames.Items(VBC) & " :- ")
-            NewLineNumber = 1
+            NewLinePos = 1
             StartLine = 1
             ' Only text followed by a line feed is added to Say. When InStr returns 0, the chunk
             ' gathered so far is spoken and the loop ends.
-            Do While NewLineNumber <= Words.Length And NewLineNumber > 0
-                NewLineNumber = InStr(StartLine, Words, vbLf)
+            Do While NewLinePos <= Words.Length And NewLinePos > 0
+                NewLinePos = InStr(StartLine, Words, vbLf)
                 ' The limit of 250 includes the player-name prefix, which is put back at the start
                 ' of every new chunk.
-                If NewLineNumber > 0 And Say.Length < 250 - (NewLineNumber - StartLine) Then
-                    Say = Say & Mid(Words, StartLine, NewLineNumber - StartLine) & " , "
-                    StartLine = NewLineNumber + 1
+                If NewLinePos > 0 And Say.Length < 250 - (NewLinePos - StartLine) Then
+                    Say = Say & Mid(Words, StartLine, NewLinePos - StartLine) & " , "
+                    StartLine = NewLinePos + 1
                 Else
                     Pt1 = Now
                     DapiSpeak(Mid(Say, 1, Say.Length - 3), 5000)
